@@ -185,7 +185,7 @@ Public Class clsHiraDUREngine
     Public Sub HIRADUR2Sync(Yoyangkiho As String)
         Dim durClient As IHIRAClient
 
-        durClient = CType(Activator.CreateInstance(Type.GetTypeFromProgID("HiraDur.Client", True), True), IHIRAClient)
+        durClient = CType(CreateObject("HiraDur.Client"), IHIRAClient)
         durClient.AdminCode = Trim(Yoyangkiho)
         durClient.SyncDB(Yoyangkiho)
     End Sub

@@ -133,11 +133,11 @@ Partial Public Class frmHiraDURPhamacy
         Call durCs.HIRADURCOMIniSave(yangbangSaup)
 
         ' DUR Engine Start
-        Dim durClient As HiraDur.IHIRAClient = Activator.CreateInstance(Type.GetTypeFromProgID("HiraDur.Client", True), True)
+        Dim durClient As HiraDur.IHIRAClient = CreateObject("HiraDur.Client")
         ' The engine objects are created once and shared by every row; with throwOnError True an
         ' unregistered ProgID throws here, before the screen is disabled.
-        Dim durPres As HiraDur.IHIRAPrescription = Activator.CreateInstance(Type.GetTypeFromProgID("HiraDur.Prescription", True), True)
-        Dim durRltSet As HiraDur.IHIRAResultSet = Activator.CreateInstance(Type.GetTypeFromProgID("HiraDur.ResultSet", True), True)
+        Dim durPres As HiraDur.IHIRAPrescription = CreateObject("HiraDur.Prescription")
+        Dim durRltSet As HiraDur.IHIRAResultSet = CreateObject("HiraDur.ResultSet")
 
         ' The filter panel and grid stay disabled while rows are sent and are re-enabled after the
         ' loop.
@@ -225,7 +225,7 @@ Partial Public Class frmHiraDURPhamacy
     End Sub
     Private Function injukSeekCall(Gubun As String, sCode As String) As String
         DllReflection("pelnodexSeek.dll", "clsSeek").InjukSearch(WSREC, myCon, Gubun, sCode)
-        injukSeekCall = Left(sCode, 8)
+        injukSeekCall = Strings.Left(sCode, 8)
     End Function
 
     Private Function wjSeek(Chart As String) As Boolean
@@ -264,7 +264,7 @@ Partial Public Class frmHiraDURPhamacy
 
         ' The first two characters of the combo text are the business code; Val below 1 rejects
         ' both "00" and non-numeric text.
-        saup = Left(cmbSaup.Text, 2)
+        saup = Strings.Left(cmbSaup.Text, 2)
         If Val(saup) < 1 Then
             Msg("사업자를 선택하세요.!!", MessageBoxButtons.OK, 1, "")
             Exit Sub

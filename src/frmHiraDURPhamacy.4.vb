@@ -159,13 +159,13 @@ Partial Public Class frmHiraDURPhamacy
                 ' Drug lines are kept in one table per year, named "durmedi" plus the first four
                 ' characters of dl_ymd. TableCreate is called once per year in the ordered result,
                 ' before that table is read.
-                If Trim(dateYear) <> Left(durList.Ymd, 4) Then
+                If Trim(dateYear) <> Strings.Left(durList.Ymd, 4) Then
 
-                    tableName = "durmedi" & Left(durList.Ymd, 4)
+                    tableName = "durmedi" & Strings.Left(durList.Ymd, 4)
 
                     TableCreate(myCon, "dur", WSREC.DBDir, tableName)
 
-                    dateYear = Left(durList.Ymd, 4)
+                    dateYear = Strings.Left(durList.Ymd, 4)
 
                 End If
 
@@ -477,9 +477,8 @@ Partial Public Class frmHiraDURPhamacy
         dur.HIRADURCOMIniSave(saup)
 
         Const progID As String = "HiraDur.Client"
-        ' Passing True makes GetTypeFromProgID throw if the ProgID is not registered, instead of
-        ' returning Nothing.
-        Dim durClient As HiraDur.IHIRAClient = Activator.CreateInstance(Type.GetTypeFromProgID(progID, True), True)
+        ' CreateObject throws if no class has that ProgID, instead of returning Nothing.
+        Dim durClient As HiraDur.IHIRAClient = CreateObject(progID)
 
         result = oneDurPhamacyCancel(durClient, dlAuto, reasonCD, Reason)
 

@@ -98,7 +98,7 @@ Partial Public Class frmHiraDURPhamacy
         Dim cDur As New CsDUR
         cDur.HIRADURCOMIniSave(tWorkYYMM)
         ' Passing True makes this throw when the HiraDur.Client ProgID is not registered.
-        Dim Spin As IHIRAClient = CType(Activator.CreateInstance(Type.GetTypeFromProgID("HiraDur.Client", True), True), IHIRAClient)
+        Dim Spin As IHIRAClient = CType(CreateObject("HiraDur.Client"), IHIRAClient)
         Dim dblMIsKey As Double = 0
         Dim intRow As Integer
         Rtn = False
