@@ -21,7 +21,7 @@ for i in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 1; done
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E
 lpoptions -d PDF >/dev/null
 dotnet build jalteTix.sln
-export MONO_IOMAP=all
+export MONO_IOMAP=all PATH="$PWD/src/bin:$PATH"   # src/bin holds cmd.exe (stubs/cmd)
 if [ "$1" = test ]; then
     xvfb-run -a dotnet test jalteTix.sln
 elif [ -n "$DISPLAY" ]; then

@@ -82,6 +82,7 @@ Namespace DevComponents.DotNetBar
 
     Public Class OfficeForm
         Inherits Form
+        Public Property EnableGlass As Boolean = True
     End Class
 
     Public Class ButtonX
