@@ -54,7 +54,7 @@ Public Class frmHiraDURList
         Dim sWeibgu As String = ""
         Dim ActSheet As Integer = TabDur.SelectedTabIndex
         Dim lastRow As Integer = sprDURList.Sheets(ActSheet).GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
-        If lastRow = 0 Then
+        If lastRow < 0 Then
             Exit Sub
         End If
         sSaup = Trim(cmbSaup.Text)
@@ -107,7 +107,7 @@ Public Class frmHiraDURList
         Dim sFile As String = ""
         Dim Sheet As Integer = TabDur.SelectedTabIndex
         Dim lastRow As Integer = sprDURList.Sheets(Sheet).GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
-        If lastRow = 0 Then
+        If lastRow < 0 Then
             Exit Sub
         End If
         Dim DurListSheet As FarPoint.Win.Spread.SheetView
