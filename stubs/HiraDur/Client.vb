@@ -201,9 +201,11 @@ Namespace HiraDur
         End Function
 
         Public Function SyncDB(adminCode As String) As Integer Implements IHIRAClient.SyncDB
-            If Not Digits(adminCode, 8) Then Return Fail(11001, adminCode)
             Rules = Nothing
-            Return If(Rule("MEDI").Any(), Fail(0), Fail(11040))
+            Dim code = If(Not Digits(adminCode, 8), Fail(11001, adminCode), If(Rule("MEDI").Any(), Fail(0), Fail(11040)))
+            ' The client shows the outcome itself, as it does for SearchMediInfo.
+            MessageBox.Show(If(code = 0, "DUR 점검기준을 동기화했습니다.", LastErrorMsg), "DUR 동기화", MessageBoxButtons.OK, If(code = 0, MessageBoxIcon.Information, MessageBoxIcon.Error))
+            Return code
         End Function
 
         Public Function SendBirthInfo(adminCode As String, drLicNo As String, motherName As String, motherBirth As String,
