@@ -33,21 +33,28 @@ Namespace pelnodexModCommon
     End Class
 
     Public Class clsSelectionTextColor
-        ''' <summary>RTF of text with each of parts in partColor (bold when asked).</summary>
+        ''' <summary>RTF of text with each of parts in partColor (bold when asked); other characters escaped as \uN.</summary>
         Public Shared Function GetRTF_Text(text As String, parts() As String, Optional baseColor As Color = Nothing, Optional partColor As Color = Nothing, Optional bold As Boolean = False) As String
-            Using rtb As New RichTextBox
-                rtb.Text = text
-                For Each p In If(parts, New String() {})
-                    Dim i = If(p = "", -1, rtb.Text.IndexOf(p))
-                    Do While i >= 0
-                        rtb.Select(i, p.Length)
-                        rtb.SelectionColor = partColor
-                        If bold Then rtb.SelectionFont = New Font(rtb.Font, FontStyle.Bold)
-                        i = rtb.Text.IndexOf(p, i + p.Length)
-                    Loop
-                Next
-                Return rtb.Rtf
-            End Using
+            Dim body As New Text.StringBuilder
+            Dim i = 0
+            Do While i < text.Length
+                Dim p = If(parts, New String() {}).FirstOrDefault(Function(x) x <> "" AndAlso String.CompareOrdinal(text, i, x, 0, x.Length) = 0)
+                If p Is Nothing Then
+                    body.Append(RtfChar(text(i)))
+                    i += 1
+                Else
+                    body.Append("{\cf1" & If(bold, "\b ", " ") & String.Concat(p.Select(AddressOf RtfChar)) & "}")
+                    i += p.Length
+                End If
+            Loop
+            Return "{\rtf1\ansi\deff0{\colortbl;\red" & partColor.R & "\green" & partColor.G & "\blue" & partColor.B & ";}" & body.ToString() & "}"
+        End Function
+
+        Private Shared Function RtfChar(c As Char) As String
+            Dim code = AscW(c)
+            If code > 127 Then Return "\u" & If(code > 32767, code - 65536, code) & "?"
+            If c = "\"c OrElse c = "{"c OrElse c = "}"c Then Return "\" & c
+            Return If(c = vbLf, "\par ", c.ToString())
         End Function
     End Class
 End Namespace

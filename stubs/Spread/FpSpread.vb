@@ -215,7 +215,7 @@ Namespace FarPoint.Win.Spread
             Return v IsNot Nothing AndAlso Boolean.TryParse(Convert.ToString(v), b) AndAlso b
         End Function
 
-        ''' <summary>What a cell shows: a Boolean for a check box, an Image, or text.</summary>
+        ''' <summary>What a cell shows: a Boolean for a check box, an Image, or text (a rich text cell's plain text).</summary>
         Friend Shared Function Shown(cell As Cell) As Object
             Dim ct = TryCast(cell.CellType, CheckBoxCellType)
             If ct IsNot Nothing Then
@@ -224,6 +224,11 @@ Namespace FarPoint.Win.Spread
                 Return If(pic IsNot Nothing, CObj(pic), checked)
             End If
             If TypeOf cell.Value Is Image Then Return cell.Value
+            If TypeOf cell.CellType Is RichTextCellType AndAlso cell.Text.StartsWith("{\rtf") Then
+                Using rtb As New RichTextBox With {.Rtf = cell.Text}
+                    Return rtb.Text
+                End Using
+            End If
             Return cell.Text
         End Function
 
