@@ -23,7 +23,9 @@ lpoptions -d PDF >/dev/null
 dotnet build jalteTix.sln
 export MONO_IOMAP=all PATH="$PWD/src/bin:$PATH"   # src/bin holds cmd.exe (stubs/cmd)
 if [ "$1" = test ]; then
-    xvfb-run -a dotnet test jalteTix.sln
+    set -o pipefail
+    xvfb-run -a dotnet test jalteTix.sln | tee /tmp/jaltetix-test.log
+    sed -n 's/.*Failed: *\([0-9]*\), Passed: *\([0-9]*\).*/\2 passed, \1 failed/p' /tmp/jaltetix-test.log
 elif [ -n "$DISPLAY" ]; then
     mono src/bin/jalteTix.exe "$@"
 else

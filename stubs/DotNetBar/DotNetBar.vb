@@ -441,6 +441,15 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property DropDownColumns As String = ""
         Public Property DropDownColumnsHeaders As String = ""
 
+        ' A table whose columns do not hold DisplayMember shows its first DropDownColumns field.
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            Dim table = TryCast(DataSource, DataTable)
+            If table IsNot Nothing AndAlso DropDownColumns <> "" AndAlso Not table.Columns.Contains(DisplayMember) Then
+                DisplayMember = DropDownColumns.Split(","c)(0).Trim()
+            End If
+            MyBase.OnDataSourceChanged(e)
+        End Sub
+
         Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
             e.DrawBackground()
             If e.Index >= 0 AndAlso e.Index < Items.Count Then
