@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.Runtime.CompilerServices
-Imports System.Security.Cryptography
-Imports Dapper
-Imports pelnodexVarSetup
-
 Namespace pelnodexModCommon
     ''' <summary>The clinic program's shared state, data access and small helpers.</summary>
     Public Module modCommon

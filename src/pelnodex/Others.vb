@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Namespace pelnodexModCommon
     Public Enum SaveLogKind
         Modify_Injuk

@@ -1,7 +1,4 @@
 ' Stand-in for HIRA's DUR client and the DUR server behind it (HiraDur.Client): checks on its own rule file, keeps what it accepted in a file.
-Imports System.Globalization
-Imports System.Runtime.InteropServices
-Imports System.Windows.Forms
 
 Namespace HiraDur
 

@@ -1,5 +1,4 @@
 ' Stand-in for the interfaces of HIRA's DUR client (HiraDur COM module): only the members src/ calls.
-Imports System.Runtime.InteropServices
 
 Namespace HiraDur
 

@@ -1,5 +1,4 @@
 ' Stand-in for HIRA's DUR prescription object (HiraDur.Prescription): what is sent to the DUR check.
-Imports System.Runtime.InteropServices
 
 Namespace HiraDur
 

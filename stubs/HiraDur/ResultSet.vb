@@ -1,5 +1,4 @@
 ' Stand-in for HIRA's DUR result set (HiraDur.ResultSet): the results of a check, walked with a cursor, and the reasons given for them.
-Imports System.Runtime.InteropServices
 
 Namespace HiraDur
 

@@ -1,5 +1,4 @@
 ' Stand-in for the DUR server's records (part of the HiraDur stand-in): held prescriptions, excluded medicines and birth reports, in a tab-separated file under ApplicationData.
-Imports System.Globalization
 
 Namespace HiraDur
 

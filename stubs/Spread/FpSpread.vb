@@ -1,9 +1,4 @@
 ' Stand-in for FarPoint.Win.Spread.FpSpread (FarPoint Spread grid control): shows the active sheet in a DataGridView, saves workbooks through NPOI, prints through a PrintDocument.
-Imports System.Collections.ObjectModel
-Imports System.Drawing.Printing
-Imports System.IO
-Imports FarPoint.Win.Spread.CellType
-Imports FarPoint.Win.Spread.Model
 
 Namespace FarPoint.Win.Spread
 

@@ -1,5 +1,4 @@
 ' Stand-in for FarPoint.Win.Spread's sheet printing: lays a sheet and its PrintInfo header out on PrintDocument pages.
-Imports System.Drawing.Printing
 
 Namespace FarPoint.Win.Spread
 

@@ -1,6 +1,4 @@
 ' Stand-in for FarPoint.Win.Spread's sheet model (SheetView, Cell, Column, headers, CellRange): what jalteTix's src uses.
-Imports FarPoint.Win.Spread.CellType
-Imports FarPoint.Win.Spread.Model
 
 Namespace FarPoint.Win.Spread
 

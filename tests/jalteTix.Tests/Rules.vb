@@ -1,5 +1,4 @@
 ' The rules and error paths the jobs rest on.
-Imports HiraDur
 
 Public Class Rules
     Inherits TestBase

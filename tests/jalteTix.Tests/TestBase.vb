@@ -1,8 +1,5 @@
 ' The tests' own setup: a new cs2002 from db/schema.sql with the rows below, an empty DUR stand-in
 ' store and no open forms for every test, then the start's Startup(); modal dialogs answered from a timer.
-Imports System.Globalization
-Imports System.Reflection
-Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
