@@ -19,7 +19,6 @@ Namespace pelnodexVarSetup
 
         Public Structure userRecord
             Public ID As String
-            Public Name As String
         End Structure
     End Class
 End Namespace
