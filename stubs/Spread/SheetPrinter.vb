@@ -185,9 +185,10 @@ Namespace FarPoint.Win.Spread
             End If
             Dim k = If(Type.GetType("Mono.Runtime") IsNot Nothing AndAlso g.PageUnit = GraphicsUnit.Display, 0.72F, 1.0F)
             Dim state = g.Save()
+            g.IntersectClip(rc) ' Mono lays the text out in the box as given but clips it to the box as scaled
             g.TranslateTransform(rc.X, rc.Y)
             g.ScaleTransform(k, k)
-            g.DrawString(text, font, brush, New RectangleF(0, 0, rc.Width, rc.Height), sf)
+            g.DrawString(text, font, brush, New RectangleF(0, 0, rc.Width, rc.Height), New StringFormat(sf) With {.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoClip})
             g.Restore(state)
         End Sub
 
