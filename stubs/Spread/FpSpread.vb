@@ -40,7 +40,18 @@ Namespace FarPoint.Win.Spread
         Inherits Control
         Implements ISupportInitialize
 
-        Private ReadOnly grid As New DataGridView
+        ''' <summary>Mono's grid moves the selection on any mouse button; a right-click inside it leaves it as it is.</summary>
+        Private Class SpreadGrid
+            Inherits DataGridView
+
+            Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+                Dim hit = HitTest(e.X, e.Y)
+                If e.Button = MouseButtons.Right AndAlso hit.RowIndex >= 0 AndAlso hit.ColumnIndex >= 0 AndAlso Me(hit.ColumnIndex, hit.RowIndex).Selected Then Return
+                MyBase.OnMouseDown(e)
+            End Sub
+        End Class
+
+        Private ReadOnly grid As New SpreadGrid
         Private ReadOnly tabs As New ToolStrip
         Private _activeSheetIndex As Integer
         Private pending As Boolean = True ' the grid waits for a rebuild from the model

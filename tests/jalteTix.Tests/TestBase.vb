@@ -157,10 +157,12 @@ INSERT INTO foodstaff VALUES ('01','K','20000101','1');"
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
-    ''' <summary>A mouse click on a grid cell, as the grid inside the spread receives it.</summary>
+    ''' <summary>A mouse click on a grid cell, as the grid inside the spread receives it (a right button presses first).</summary>
     Protected Shared Sub Click(spread As Control, row As Integer, col As Integer, Optional button As MouseButtons = MouseButtons.Left)
         Application.DoEvents()
         Dim grid = spread.Controls.OfType(Of DataGridView)().Single()
+        Dim rc = grid.GetCellDisplayRectangle(col, row, False)
+        If button = MouseButtons.Right Then Raise(grid, "OnMouseDown", New MouseEventArgs(button, 1, rc.X + 5, rc.Y + 5, 0))
         Raise(grid, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(col, row, 5, 5, New MouseEventArgs(button, 1, 5, 5, 0)))
     End Sub
 
