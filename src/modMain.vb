@@ -2,7 +2,8 @@
 ''' The start: reads the settings and the hospital's setup, opens the database, then runs the job its
 ''' first argument names: a screen (list, pharmacy) until it closes, or one DUR engine call made as the
 ''' clinic's prescription and reception screens make it (send, cancel, resend, birth, patient,
-''' medinfo, sync, update). It prints the call's result and exits with 0 when it is True.
+''' medinfo, sync, update), or its prescription reason dialog (reason). It prints the call's result and
+''' exits with 0 when it is True.
 ''' Words name=value give saup (01), weibgu (2 outpatient, 1 inpatient), yuhyung (04), pregnant (1)
 ''' and repeat (1, an inpatient repeat-day prescription).
 ''' </summary>
@@ -42,8 +43,13 @@ Module modMain
                 engine.HIRADUR2Sync(WKSREC(saup).Yoyangno)
             Case "update"
                 ok = engine.HiraDURUpdate(myCon, a(1))
+            Case "reason"
+                Dim dlg As New frmHiraDUREngine
+                dlg.ShowDialog()
+                Console.WriteLine("reason: " & dlg.durReason)
+                Exit Sub
             Case Else
-                Console.Error.WriteLine("usage: jalteTix.exe list | pharmacy | send[:2017|:2|:2017cls] | cancel | resend | birth | patient | medinfo | sync | update (see README)")
+                Console.Error.WriteLine("usage: jalteTix.exe list | pharmacy | send[:2017|:2|:2017cls] | cancel | resend | birth | patient | medinfo | sync | update | reason (see README)")
                 Environment.ExitCode = 2
                 Exit Sub
         End Select

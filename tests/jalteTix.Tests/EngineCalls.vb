@@ -146,8 +146,6 @@ Public Class EngineCalls
                                           d.txtReason.Text = "  환자 요청  "
                                           d.cmdOk.PerformClick()
                                       End Sub)
-        Dim f As New frmHiraDUREngine
-        f.ShowDialog()
-        Assert.Equal("환자 요청", f.durReason)
+        Assert.Equal("reason: 환자 요청", Run("reason"))
     End Sub
 End Class
