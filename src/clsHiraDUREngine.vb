@@ -167,7 +167,7 @@ Public Class clsHiraDUREngine
 
     Public Function HiraDURList(tCon As MySqlConnection, sRec As SuRec, ksRec() As KwaSuRec) As Boolean
         If FormActing("frmHiraDURList") Then
-            With New frmHiraDURList
+            With Application.OpenForms("frmHiraDURList")
                 .WindowState = FormWindowState.Normal
             End With
             HiraDURList = False
@@ -269,7 +269,7 @@ Public Class clsHiraDUREngine
                 .Gyobu = Val(Mid(Gyobu, 9, 5))
                 .adminType = "M"
                 .Jumin = wJr.Jumin
-                .Suname = GetStr(Strings.Left(wJr.Suname, 10), 0)
+                .Suname = Strings.Left(wJr.Suname, 10)
                 .Tel = WJ.Tel
                 .Pregnant = wJr.Gongje
                 .Yoyangkiho = Yoyangkiho
@@ -657,12 +657,14 @@ Public Class clsHiraDUREngine
                 If fDurCancel.reasonCancel Then
                     HIRADUR2Cancel = False
                     MsgBox("사유전송을 취소 하였습니다.!!", MsgBoxStyle.Critical, "샘플메디 (주)")
+                    fDurCancel.Dispose()
                     fDurCancel = Nothing
                     Exit Function
                 Else
                     reasonCD = fDurCancel.reasonCD
                     reason = fDurCancel.Reason
                 End If
+                fDurCancel.Dispose()
                 fDurCancel = Nothing
 
                 oreasonCD = reasonCD
@@ -693,7 +695,6 @@ nextDurCancel:
                             cancelOk = False
                             Exit For
                         End If
-                        Continue For
                     Case 16006
                         retryCnt = retryCnt + 1
                         If retryCnt <= 2 Then   '3회 재시도
@@ -962,7 +963,7 @@ L0:
         With dlR
             .Jinchal = ojrR.Jinchal
             .Jumin = ojrR.Jumin
-            .Suname = GetStr(Strings.Left(ojrR.Suname, 10), 0)
+            .Suname = Strings.Left(ojrR.Suname, 10)
             .Tel = WJ.Tel
             .Pregnant = ojrR.Gongje
             .Gongsang = ojrR.Gongsang
@@ -1372,7 +1373,7 @@ L0:
 
         With dlR
             .Jumin = ojrR.Jumin
-            .Suname = GetStr(Strings.Left(ojrR.Suname, 10), 0)
+            .Suname = Strings.Left(ojrR.Suname, 10)
             .Tel = WJ.Tel
             .Pregnant = ojrR.Gongje
             .Gongsang = ojrR.Gongsang
@@ -1717,7 +1718,7 @@ L0:
                              Optional tappPath As String = "") As Boolean
 
         If FormActing("frmHiraDURPhamacy") Then
-            With New frmHiraDURPhamacy
+            With Application.OpenForms("frmHiraDURPhamacy")
                 .WindowState = FormWindowState.Normal
             End With
             PhamacyHiraDURSend2017 = True
@@ -1737,7 +1738,7 @@ L0:
         End With
     End Function
 
-    Public Function HIRADURCancelReasonSelect(Chart As String, Suname As String, reasonCD As String, Reason As String) As Boolean
+    Public Function HIRADURCancelReasonSelect(Chart As String, Suname As String, ByRef reasonCD As String, ByRef Reason As String) As Boolean
 
         reasonCD = ""
         Reason = ""
@@ -1761,6 +1762,7 @@ L0:
             reasonCD = fDurCancel.reasonCD
             Reason = fDurCancel.Reason
         End If
+        fDurCancel.Dispose()
         fDurCancel = Nothing
     End Function
 
@@ -2247,8 +2249,8 @@ L0:
                             Case "B", "D"
 
                         End Select
-                        If durRltSet.MedicineSerialNo <= UBound(durMedi, 1) Then
-                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi(durRltSet.MedicineSerialNo).ysCode, durMedi(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
+                        If durRltSet.MedicineSerialNo <= UBound(durMedi2, 1) Then
+                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
                                 rltReportAdd(durRltSet, idx2, mReason1, mReason2, CStr(Chr(durRltSet.Level)), True)
                             End If
                             rltArrayAdd(durRltSet, durRlt2, mReason3, reasonCD, reason)
@@ -2263,7 +2265,7 @@ L0:
                         My_EXECUTE(myCon, sqlStr, WSREC.DBDir)
                     End If
                     durReportSend(durClient, durPres, durRltSet)
-                    durRltInsertNew(dlR, durRltSet, durRlt2, durMedi, drmTbl)
+                    durRltInsertNew(dlR, durRltSet, durRlt2, durMedi2, drmTbl)
                     HIRADURSendOneFromBG = True
                     Exit Function
                 Else    '점검해야 하는 사항이 없는 경우

@@ -198,6 +198,7 @@ Public Class clsHiraDUREngine2017
                     Next
                     Call durMediUpdate(dlR, durRltSet, durRlt2, durMediZZR, durMediTb)
                     Call durListPhamacyUpdate(dlR)
+                    Result = True
                 Else
                     Call durListPhamacyUpdate(dlR)
                     Result = True
@@ -321,6 +322,7 @@ L0:
             Reason = frmHiraDurCancelReason.Reason
         End If
 
+        frmHiraDurCancelReason.Dispose()
         frmHiraDurCancelReason = Nothing
 
     End Function
@@ -418,7 +420,7 @@ L0:
         With dlR
             .Jinchal = ojrR.Jinchal
             .Jumin = ojrR.Jumin
-            .Suname = GetStr(Left(ojrR.Suname, 10), 0)
+            .Suname = Left(ojrR.Suname, 10)
 
             .Tel = WJ.Tel
             .Pregnant = ojrR.Gongje

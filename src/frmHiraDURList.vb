@@ -487,6 +487,11 @@ Public Class frmHiraDURList
                 mySpd.SetRowHeight(RowPoint, CInt(mySpd.GetPreferredRowHeight(RowPoint)))
             Else
                 For Each row1 As DataRow In Rrs.Rows
+                    ' Each reason after the first takes the next row.
+                    If row1 IsNot Rrs.Rows(0) Then
+                        RowPoint = RowPoint + 1
+                        mySpd.RowCount = mySpd.RowCount + 1
+                    End If
                     Call drlRecordClear(drlRecord)
                     drlRecord = drlReadFromRs(row1)
 

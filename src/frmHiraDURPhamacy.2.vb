@@ -95,7 +95,7 @@ Partial Public Class frmHiraDURPhamacy
 
         End If
 
-        tYmd = Replace(dtpPmymd.Value, "-", "")
+        tYmd = Format(dtpPmymd.Value, "yyyyMMdd")
 
         ' Only a flag of exactly "1" enables the pharmacist list. Any other value, including the
         ' "0" returned when no setting exists, locks the combo to the prescribing-doctor entry

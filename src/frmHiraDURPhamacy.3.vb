@@ -109,7 +109,7 @@ Partial Public Class frmHiraDURPhamacy
 
         ' This string is compared as text with emp_ymd and emp_eymd, so it must have the same
         ' format as the stored values.
-        sPmymd = Replace(CStr(dtpPmymd.Value), "-", "")
+        sPmymd = Format(dtpPmymd.Value, "yyyyMMdd")
 
         sempCode = Trim(cmbEmployee.SelectedValue)
 

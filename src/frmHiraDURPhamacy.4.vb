@@ -293,6 +293,8 @@ Partial Public Class frmHiraDURPhamacy
                     If Rs2.Rows.Count = 0 Then
 
                         .SetRowHeight(sw_Row, .GetPreferredRowHeight(sw_Row))
+                        ' With no drug lines the record keeps its own row.
+                        sw_Row = sw_Row + 1
 
                     Else
 
@@ -682,8 +684,9 @@ Partial Public Class frmHiraDURPhamacy
 
         With sprDURList.Sheets(0)
 
+            ' The span's top row; a cell outside any span is its own top row.
             rngData = .GetSpanCell(Row, Col)
-            chRows = Row + rngData.Row
+            chRows = If(rngData Is Nothing, Row, rngData.Row)
 
             If chRows > 0 Then
 
@@ -693,7 +696,7 @@ Partial Public Class frmHiraDURPhamacy
 
         End With
 
-        spanTopRowSeek = Row
+        spanTopRowSeek = chRows
 
     End Function
 

@@ -24,6 +24,8 @@ Public Class frmHiraDurCancelReason
         Select Case UCase(selectedCode)
             Case "MT"
                 txtReason.Enabled = True
+                ' The code another item left in the box is no reason.
+                txtReason.Text = ""
             Case Else
                 txtReason.Enabled = False
                 txtReason.Text = Microsoft.VisualBasic.Left(selectedCode, 2)

@@ -242,9 +242,8 @@ Partial Public Class frmHiraDurReason
             Case "5" ''병용금기
                 Select Case UCase(Strings.Left(creasonStr, 1))
                     Case "E"
-                        ' Here the whole trimmed code must equal "T", unlike type 8, which tests
-                        ' only the first letter.
-                        If UCase(reasonStr) = "T" Then
+                        ' As for type 8, only the first letter of the code is tested.
+                        If UCase(Strings.Left(reasonStr, 1)) = "T" Then
                             ' The claim text is built as "<code>/<text>", e.g. code "E…" with text
                             ' "abc" gives "E/abc".
                             creasonText = Strings.Left(creasonStr, 1) & "/" & reasonText
@@ -416,6 +415,10 @@ Partial Public Class frmHiraDurReason
                         If .Cells(i, colIdx("제외")).Value Then
                             exMediCode = Trim(.Cells(i, colIdx("약품코드")).Text)
                             Result = durClient.InsertExMedi(exMediCode)
+                            If (Result <> 0) Then
+                                MsgBox("오류 : 제외약품 등록 실패:" & CStr(Result), MsgBoxStyle.Critical, "예 시 회 사 (주)")
+                                Exit Sub
+                            End If
                         End If
                     Case Else
                         Select Case Trim(durRlt2(nRow).Type)

@@ -175,7 +175,7 @@ Partial Public Class frmHiraDurReason
 
             ' The default must be the last item, T. Without R there are 12 items (last index 11);
             ' with R there are 13 (last index 12). This test must agree with the one that adds R.
-            If dlR.Weibgu = "1" Then
+            If Trim(dlR.Weibgu) = "1" Then
                 .SelectedIndex = 12
             Else
                 .SelectedIndex = 11

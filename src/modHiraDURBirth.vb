@@ -150,24 +150,27 @@ Module modHiraDURBirth
                                    ByVal Sex As String, ByVal motherName As String, ByVal motherBirth As String,
                                    ByRef babyBirthTime As String, ByRef babyGubun As String, ByRef babySeq As String) As Boolean
         Dim frm As New frmHiraDURBirthInfo
-        ' The form is reset so that closing the dialog without saving leaves inInserted False. The
-        ' caller's values then stay unchanged.
-        frm.inInserted = False
-        frm.babyBirthTime = ""
-        frm.babyGubun = ""
-        frm.babySeq = ""
-        If frm.firstSetting(Chart, Suname, birthDay, Sex, motherName, motherBirth,
-                            babyBirthTime, babyGubun, babySeq, "") = False Then Return False
+        Try
+            ' The form is reset so that closing the dialog without saving leaves inInserted False. The
+            ' caller's values then stay unchanged.
+            frm.inInserted = False
+            frm.babyBirthTime = ""
+            frm.babyGubun = ""
+            frm.babySeq = ""
+            If frm.firstSetting(Chart, Suname, birthDay, Sex, motherName, motherBirth,
+                                babyBirthTime, babyGubun, babySeq, "") = False Then Return False
 
-        frm.ShowDialog()
-        If frm.inInserted = False Then Return False
+            frm.ShowDialog()
+            If frm.inInserted = False Then Return False
 
-        babyBirthTime = frm.babyBirthTime
-        babyGubun = frm.babyGubun
-        babySeq = frm.babySeq
-        frm = Nothing
+            babyBirthTime = frm.babyBirthTime
+            babyGubun = frm.babyGubun
+            babySeq = frm.babySeq
 
-        Return True
+            Return True
+        Finally
+            frm.Dispose()
+        End Try
     End Function
 
     Public Sub wjBirthInfoUpdate(ByVal Chart As String, ByVal babyBirthTime As String,

@@ -382,7 +382,8 @@ Module modHiraDUREngine
             sqlPgm = "cmd.exe"
         End If
 
-        sqlArg = " /C " & pgFile & " -list -batch " & dbFile & " "" SELECT * FROM " & tableName & " "" > " & csvFile
+        ' Paths are quoted, and the whole line once more, as the shell strips its first and last quote.
+        sqlArg = " /C """"" & pgFile & """ -list -batch """ & dbFile & """ "" SELECT * FROM " & tableName & " "" > """ & csvFile & """"""
         RC = commandExecute(sqlPgm, sqlArg, True, False)
 
         If RC = False Then
@@ -1369,37 +1370,37 @@ Module modHiraDUREngine
             End If
 
             sqlStr = " UPDATE durlist SET "
-            sqlStr = sqlStr & vbCrLf & " dl_send = '" & odlR.Send & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_orgprscpresdt = '" & odlR.orgPrscPresDt & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_orgmprscgrantno = '" & odlR.orgMprscGrantNo & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_orgmrgno = '" & odlR.orgMrgNo & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_inout = '" & odlR.inOut & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_pmchk = '" & odlR.pmChk & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_tewonday = '" & odlR.tewonDay & "', "
+            sqlStr = sqlStr & vbCrLf & " dl_send = @Send, "
+            sqlStr = sqlStr & vbCrLf & " dl_orgprscpresdt = @orgPrscPresDt, "
+            sqlStr = sqlStr & vbCrLf & " dl_orgmprscgrantno = @orgMprscGrantNo, "
+            sqlStr = sqlStr & vbCrLf & " dl_orgmrgno = @orgMrgNo, "
+            sqlStr = sqlStr & vbCrLf & " dl_inout = @inOut, "
+            sqlStr = sqlStr & vbCrLf & " dl_pmchk = @pmChk, "
+            sqlStr = sqlStr & vbCrLf & " dl_tewonday = @tewonDay, "
             sqlStr = sqlStr & vbCrLf & " dl_etc5 = '0', "
             sqlStr = sqlStr & vbCrLf & " dl_jrauto = " & odlR.jrAuto & ", "
-            sqlStr = sqlStr & vbCrLf & " dl_jinchal = '" & odlR.Jinchal & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_suname = '" & odlR.Suname & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_tel = '" & odlR.Tel & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_pregnant = '" & odlR.Pregnant & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_docname = '" & odlR.docName & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_doctype = '" & odlR.docType & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_meonheo = '" & odlR.Meonheo & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_vcode = '" & odlR.VCode & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_kwamok = '" & odlR.Kwamok & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_skcode = '" & odlR.skCode & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_type = '" & odlR.Type & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_jojechamgo = '" & odlR.jojeChamgo & "', "
+            sqlStr = sqlStr & vbCrLf & " dl_jinchal = @Jinchal, "
+            sqlStr = sqlStr & vbCrLf & " dl_suname = @Suname, "
+            sqlStr = sqlStr & vbCrLf & " dl_tel = @Tel, "
+            sqlStr = sqlStr & vbCrLf & " dl_pregnant = @Pregnant, "
+            sqlStr = sqlStr & vbCrLf & " dl_docname = @docName, "
+            sqlStr = sqlStr & vbCrLf & " dl_doctype = @docType, "
+            sqlStr = sqlStr & vbCrLf & " dl_meonheo = @Meonheo, "
+            sqlStr = sqlStr & vbCrLf & " dl_vcode = @VCode, "
+            sqlStr = sqlStr & vbCrLf & " dl_kwamok = @Kwamok, "
+            sqlStr = sqlStr & vbCrLf & " dl_skcode = @skCode, "
+            sqlStr = sqlStr & vbCrLf & " dl_type = @Type, "
+            sqlStr = sqlStr & vbCrLf & " dl_jojechamgo = @jojeChamgo, "
             sqlStr = sqlStr & vbCrLf & " dl_ilsu = " & odlR.Ilsu & ", "
-            sqlStr = sqlStr & vbCrLf & " dl_prscyn = '" & odlR.prscYn & "', "
+            sqlStr = sqlStr & vbCrLf & " dl_prscyn = @prscYn, "
             sqlStr = sqlStr & vbCrLf & " dl_medcount = " & odlR.medCount & ", "
-            sqlStr = sqlStr & vbCrLf & " dl_etc1 = '" & odlR.Etc1 & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_etc2 = '" & odlR.Etc2 & "', "
-            sqlStr = sqlStr & vbCrLf & " dl_etc3 = '" & odlR.Gongsang & "', "
+            sqlStr = sqlStr & vbCrLf & " dl_etc1 = @Etc1, "
+            sqlStr = sqlStr & vbCrLf & " dl_etc2 = @Etc2, "
+            sqlStr = sqlStr & vbCrLf & " dl_etc3 = @Gongsang, "
             sqlStr = sqlStr & vbCrLf & " dl_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
-            sqlStr = sqlStr & vbCrLf & " dl_upuser = '" & HUsrR.ID & "' "
+            sqlStr = sqlStr & vbCrLf & " dl_upuser = @ID "
             sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & odlR.Auto & " "
-            My_EXECUTE(myCon, sqlStr, "")
+            My_EXECUTE(myCon, sqlStr, "", odlR, New With {HUsrR.ID})
 
         Else
             sqlStr = " REPLACE INTO durlist "
@@ -1408,12 +1409,12 @@ Module modHiraDUREngine
             sqlStr = sqlStr & vbCrLf & " dl_dreasoncd, dl_dreason, dl_orgprscpresdt, dl_orgmprscgrantno, dl_orgmrgno, dl_indate, dl_update, dl_dcdate, dl_inuser, dl_upuser, dl_dcuser, dl_insign, dl_upsign, dl_dcsign, dl_incert, "
             sqlStr = sqlStr & vbCrLf & " dl_upcert, dl_dccert, dl_etc1, dl_etc2, dl_etc3, dl_etc4, dl_etc5, dl_computer, dl_etc6, dl_etc7, dl_etc8, dl_etc9, dl_etc10 ) "
             sqlStr = sqlStr & vbCrLf & " VALUES ( "
-            sqlStr = sqlStr & vbCrLf & " " & odlR.Auto & ", " & odlR.jrAuto & ", '" & odlR.Saup & "', '" & odlR.Weibgu & "', '" & odlR.Chart & "', '" & odlR.Yuhyung & "', '" & odlR.Jinchal & "', '" & odlR.Ymd & "', '" & odlR.Send & "', '" & odlR.inOut & "', '" & odlR.tewonDay & "', "
-            sqlStr = sqlStr & vbCrLf & " " & odlR.Gyobu & ", '" & odlR.adminType & "', '', '" & odlR.Suname & "', '" & odlR.Tel & "', '" & odlR.Pregnant & "', '" & odlR.Yoyangkiho & "', '" & odlR.Hospital & "', '" & odlR.inTime & "', '" & odlR.docName & "', "
-            sqlStr = sqlStr & vbCrLf & " '" & odlR.docType & "', '" & odlR.Meonheo & "', '" & odlR.VCode & "', '" & odlR.Kwamok & "', '" & odlR.skCode & "', '" & odlR.Type & "', '" & odlR.jojeChamgo & "', " & odlR.Ilsu & ", '" & odlR.swCode & "', "
-            sqlStr = sqlStr & vbCrLf & " '" & odlR.swLicense & "', '" & odlR.prscYn & "', " & odlR.medCount & ", '" & odlR.Dc & "', '', '', '" & odlR.orgPrscPresDt & "', '" & odlR.orgMprscGrantNo & "', '" & odlR.orgMrgNo & "', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
-            sqlStr = sqlStr & vbCrLf & " '', '', '" & HUsrR.ID & "', '', '', NULL, NULL, NULL, '', '', '', '" & odlR.Etc1 & "', '" & odlR.Etc2 & "', '" & odlR.Gongsang & "', '', '0', '" & odlR.Computer & "', '', '', '', '', '' ) "
-            My_EXECUTE(myCon, sqlStr, "")
+            sqlStr = sqlStr & vbCrLf & " " & odlR.Auto & ", " & odlR.jrAuto & ", @Saup, @Weibgu, @Chart, @Yuhyung, @Jinchal, @Ymd, @Send, @inOut, @tewonDay, "
+            sqlStr = sqlStr & vbCrLf & " " & odlR.Gyobu & ", @adminType, '', @Suname, @Tel, @Pregnant, @Yoyangkiho, @Hospital, @inTime, @docName, "
+            sqlStr = sqlStr & vbCrLf & " @docType, @Meonheo, @VCode, @Kwamok, @skCode, @Type, @jojeChamgo, " & odlR.Ilsu & ", @swCode, "
+            sqlStr = sqlStr & vbCrLf & " @swLicense, @prscYn, " & odlR.medCount & ", @Dc, '', '', @orgPrscPresDt, @orgMprscGrantNo, @orgMrgNo, DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
+            sqlStr = sqlStr & vbCrLf & " '', '', @ID, '', '', NULL, NULL, NULL, '', '', '', @Etc1, @Etc2, @Gongsang, '', '0', @Computer, '', '', '', '', '' ) "
+            My_EXECUTE(myCon, sqlStr, "", odlR, New With {HUsrR.ID})
 
             odlR.Auto = dlAutoSeek(odlR)
         End If
@@ -1455,25 +1456,30 @@ Module modHiraDUREngine
         My_EXECUTE(myCon, sqlStr, "")
 
         Dim sqlList As New List(Of String)
+        Dim sqlValues As New Dictionary(Of String, Object)
 
         For nCount = 1 To UBound(ojyR)
             odrmR = drmRecordSetting(odlR, ojyR(nCount))
             odrmR.Auto = nCount
             odrmR.Seq = nCount
 
-            sqlStr = String.Format(" ({0}, {1}, '{2}', '{3}', {4}, {5}" + vbCrLf +
-                "						, '{6}', '{7}', '{8}', '{9}', '{10}', '{11}'" + vbCrLf +
-                "						, {12}, {13}, {14}, '{15}', '{16}', '{17}'" + vbCrLf +
-                "						, '{18}', '0', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', '', '{19}'" + vbCrLf +
+            sqlStr = String.Format(" ({0}, {1}, @Chart{20}, @Ymd{20}, {4}, {5}" + vbCrLf +
+                "						, @orderNumber{20}, @ysCode{20}, @yCode{20}, @ysMyung{20}, @Sungbun{20}, @sungName{20}" + vbCrLf +
+                "						, {12}, {13}, {14}, @Yongbup{20}, @Yakgu{20}, @Bigup{20}" + vbCrLf +
+                "						, @inOut{20}, '0', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', '', @USERNAME" + vbCrLf +
                 "						, '', '', NULL, NULL, NULL, ''" + vbCrLf +
                 "						, '', '', '', '', '', ''" + vbCrLf +
                 "						, '' ) ",
                 odrmR.dlAuto, odrmR.Auto, odrmR.Chart, odrmR.Ymd, odrmR.Seq, odrmR.jySeq,
                 odrmR.orderNumber, odrmR.ysCode, odrmR.yCode, odrmR.ysMyung, odrmR.Sungbun, odrmR.sungName,
                 odrmR.hToyak, odrmR.Haesu, odrmR.Chongto, odrmR.Yongbup, odrmR.Yakgu, odrmR.Bigup,
-                odrmR.inOut, USERNAME)
+                odrmR.inOut, USERNAME, nCount)
 
             sqlList.Add(sqlStr)
+            ' Each row's texts are the values of @name and its row number.
+            For Each f In GetType(durMediRecord).GetFields()
+                sqlValues(f.Name & nCount) = f.GetValue(odrmR)
+            Next
         Next
 
         If sqlList.Count > 0 Then
@@ -1489,7 +1495,7 @@ Module modHiraDUREngine
 
             sqlStr = sqlStr & String.Join(",", sqlList.ToArray())
 
-            My_EXECUTE(myCon, sqlStr, WSREC.DBDir)
+            My_EXECUTE(myCon, sqlStr, WSREC.DBDir, sqlValues, New With {USERNAME})
         End If
     End Sub
 
@@ -2197,7 +2203,7 @@ Module modHiraDUREngine
     Public Function samePhamacyReasonSeek(ByVal drmTbl As String, ByVal Chart As String _
                                           , ByVal Ymd As String, ByVal ysCode As String, ByVal orderNumber As String _
                                           , ByVal drlType As String, ByVal drlLevel As String _
-                                          , ByVal reasonCD As String, ByVal Reason As String) As Boolean
+                                          , ByRef reasonCD As String, ByRef Reason As String) As Boolean
         Dim rsDur As DataTable
         Dim sqlStr As String
 
@@ -2232,8 +2238,8 @@ Module modHiraDUREngine
         With objControl
             .selectionStart = 0
             .SelectionLength = .text.length
-            .SelStart = 0
-            .SelLength = HLen(.Text)
+            .SelectionStart = 0
+            .SelectionLength = HLen(.Text)
         End With
     End Sub
 
@@ -2242,16 +2248,16 @@ Module modHiraDUREngine
 
         sqlStr = " UPDATE durlist SET "
         sqlStr = sqlStr & vbCrLf & " dl_pmchk = '2', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmno = '" & odlR.pmNO & "', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmname = '" & odlR.pmName & "', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmmeonheo = '" & odlR.pmMeonheo & "', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmymd = '" & odlR.Pmymd & "', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmtime = '" & odlR.pmTime & "', "
-        sqlStr = sqlStr & vbCrLf & " dl_pmuser = '" & USERNAME & "', "
+        sqlStr = sqlStr & vbCrLf & " dl_pmno = @pmNO, "
+        sqlStr = sqlStr & vbCrLf & " dl_pmname = @pmName, "
+        sqlStr = sqlStr & vbCrLf & " dl_pmmeonheo = @pmMeonheo, "
+        sqlStr = sqlStr & vbCrLf & " dl_pmymd = @Pmymd, "
+        sqlStr = sqlStr & vbCrLf & " dl_pmtime = @pmTime, "
+        sqlStr = sqlStr & vbCrLf & " dl_pmuser = @USERNAME, "
         sqlStr = sqlStr & vbCrLf & " dl_pmdate = DATE_FORMAT(now(),'%Y%m%d%H%i%s') "
         sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & odlR.Auto & " "
         sqlStr = sqlStr & vbCrLf & " AND dl_dc <> '1' "
-        My_EXECUTE(myCon, sqlStr, "")
+        My_EXECUTE(myCon, sqlStr, "", odlR, New With {USERNAME})
     End Sub
 
     Public Function serverSetupRead(ByVal suKwamok As String, ByVal suNo As String) As String
@@ -2298,9 +2304,9 @@ Module modHiraDUREngine
             odlR.Send = "1"
         End If
 
-        durListSave(dlR, durChanged)
+        durListSave(odlR, durChanged)
 
-        durMediSave(dlR, dJy, drmTbl)
+        durMediSave(odlR, dJy, drmTbl)
     End Sub
 
     Public Sub durTableUpdate(ByVal odlR As durListRecord, Optional ByVal Sended As Boolean = False)
@@ -2311,38 +2317,38 @@ Module modHiraDUREngine
         End If
 
         sqlStr = " UPDATE durlist SET "
-        sqlStr = sqlStr & " dl_etc6 = '" & odlR.Etc6 & "', "
-        sqlStr = sqlStr & " dl_send = '" & odlR.Send & "', "
-        sqlStr = sqlStr & " dl_orgprscpresdt = '" & odlR.orgPrscPresDt & "', "
-        sqlStr = sqlStr & " dl_orgmprscgrantno = '" & odlR.orgMprscGrantNo & "', "
-        sqlStr = sqlStr & " dl_orgmrgno = '" & odlR.orgMrgNo & "', "
-        sqlStr = sqlStr & " dl_inout = '" & odlR.inOut & "', "
-        sqlStr = sqlStr & " dl_tewonday = '" & odlR.tewonDay & "', "
+        sqlStr = sqlStr & " dl_etc6 = @Etc6, "
+        sqlStr = sqlStr & " dl_send = @Send, "
+        sqlStr = sqlStr & " dl_orgprscpresdt = @orgPrscPresDt, "
+        sqlStr = sqlStr & " dl_orgmprscgrantno = @orgMprscGrantNo, "
+        sqlStr = sqlStr & " dl_orgmrgno = @orgMrgNo, "
+        sqlStr = sqlStr & " dl_inout = @inOut, "
+        sqlStr = sqlStr & " dl_tewonday = @tewonDay, "
         sqlStr = sqlStr & " dl_etc5 = '0', "
         sqlStr = sqlStr & " dl_jrauto = " & odlR.jrAuto & ", "
-        sqlStr = sqlStr & " dl_jinchal = '" & odlR.Jinchal & "', "
-        sqlStr = sqlStr & " dl_suname = '" & odlR.Suname & "', "
-        sqlStr = sqlStr & " dl_tel = '" & odlR.Tel & "', "
-        sqlStr = sqlStr & " dl_pregnant = '" & odlR.Pregnant & "', "
-        sqlStr = sqlStr & " dl_docname = '" & odlR.docName & "', "
-        sqlStr = sqlStr & " dl_doctype = '" & odlR.docType & "', "
-        sqlStr = sqlStr & " dl_meonheo = '" & odlR.Meonheo & "', "
-        sqlStr = sqlStr & " dl_vcode = '" & odlR.VCode & "', "
-        sqlStr = sqlStr & " dl_kwamok = '" & odlR.Kwamok & "', "
-        sqlStr = sqlStr & " dl_skcode = '" & odlR.skCode & "', "
-        sqlStr = sqlStr & " dl_type = '" & odlR.Type & "', "
-        sqlStr = sqlStr & " dl_jojechamgo = '" & odlR.jojeChamgo & "', "
+        sqlStr = sqlStr & " dl_jinchal = @Jinchal, "
+        sqlStr = sqlStr & " dl_suname = @Suname, "
+        sqlStr = sqlStr & " dl_tel = @Tel, "
+        sqlStr = sqlStr & " dl_pregnant = @Pregnant, "
+        sqlStr = sqlStr & " dl_docname = @docName, "
+        sqlStr = sqlStr & " dl_doctype = @docType, "
+        sqlStr = sqlStr & " dl_meonheo = @Meonheo, "
+        sqlStr = sqlStr & " dl_vcode = @VCode, "
+        sqlStr = sqlStr & " dl_kwamok = @Kwamok, "
+        sqlStr = sqlStr & " dl_skcode = @skCode, "
+        sqlStr = sqlStr & " dl_type = @Type, "
+        sqlStr = sqlStr & " dl_jojechamgo = @jojeChamgo, "
         sqlStr = sqlStr & " dl_ilsu = " & odlR.Ilsu & ", "
-        sqlStr = sqlStr & " dl_prscyn = '" & odlR.prscYn & "', "
+        sqlStr = sqlStr & " dl_prscyn = @prscYn, "
         sqlStr = sqlStr & " dl_medcount = " & odlR.medCount & ", "
-        sqlStr = sqlStr & " dl_etc1 = '" & odlR.Etc1 & "', "
-        sqlStr = sqlStr & " dl_etc2 = '" & odlR.Etc2 & "', "
-        sqlStr = sqlStr & " dl_etc3 = '" & odlR.Gongsang & "', "
+        sqlStr = sqlStr & " dl_etc1 = @Etc1, "
+        sqlStr = sqlStr & " dl_etc2 = @Etc2, "
+        sqlStr = sqlStr & " dl_etc3 = @Gongsang, "
         sqlStr = sqlStr & " dl_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
-        sqlStr = sqlStr & " dl_upuser = '" & USERNAME & "' "
+        sqlStr = sqlStr & " dl_upuser = @USERNAME "
         sqlStr = sqlStr & " WHERE dl_auto = " & odlR.Auto & " "
 
-        My_EXECUTE(myCon, sqlStr, WSREC.DBDir)
+        My_EXECUTE(myCon, sqlStr, WSREC.DBDir, odlR, New With {USERNAME})
     End Sub
 
     Public Sub durRltInsertNew(ByVal odlR As durListRecord, ByVal durRltSet As HiraDur.IHIRAResultSet, ByVal durRlt2() As durResultSet2 _

@@ -27,9 +27,21 @@ Namespace pelnodexModCommon
             Return dt
         End Function
 
-        Public Function My_EXECUTE(con As MySqlConnection, sql As String, db As String) As Integer
+        ''' <summary>Runs sql; each public field or property of values (a record, New With {...}) or each entry
+        ''' of a Dictionary is the value of @its name, Nothing sent as ''.</summary>
+        Public Function My_EXECUTE(con As MySqlConnection, sql As String, db As String, ParamArray values() As Object) As Integer
             UseDb(con, db)
             Using cmd As New MySqlCommand(sql, con)
+                For Each v In values
+                    Dim named = TryCast(v, IDictionary(Of String, Object))
+                    If named Is Nothing Then
+                        named = v.GetType().GetFields().ToDictionary(Function(f) f.Name, Function(f) f.GetValue(v))
+                        For Each p In v.GetType().GetProperties() : named(p.Name) = p.GetValue(v) : Next
+                    End If
+                    For Each n In named
+                        If Not cmd.Parameters.Contains("@" & n.Key) Then cmd.Parameters.AddWithValue("@" & n.Key, If(n.Value, ""))
+                    Next
+                Next
                 Return cmd.ExecuteNonQuery()
             End Using
         End Function
@@ -93,8 +105,8 @@ Namespace pelnodexModCommon
 
         Public Function commandExecute(program As String, args As String, wait As Boolean, show As Boolean) As Boolean
             Try
-                ' Mono on Unix splits the line as a POSIX shell does, where a backslash escapes.
-                If Environment.OSVersion.Platform = PlatformID.Unix Then args = args.Replace("\", "\\")
+                ' Mono on Unix splits the line as a POSIX shell does; single quoted, the program gets it whole, as on Windows.
+                If Environment.OSVersion.Platform = PlatformID.Unix Then args = "'" & args.Replace("'", "'\''") & "'"
                 Dim psi As New ProcessStartInfo(program, args) With {.UseShellExecute = False, .CreateNoWindow = Not show}
                 Using p = Process.Start(psi)
                     If Not wait Then Return True

@@ -2,13 +2,16 @@
 ' backslashes of Windows paths turned to slashes, and returns its exit code.
 Module cmd
     Function Main(args As String()) As Integer
-        Dim at = Array.FindIndex(args, Function(a) a.ToUpper() = "/C")
+        ' The command line as Windows hands it over (commandExecute passes it as one word).
+        Dim line = String.Join(" ", args)
+        Dim at = line.IndexOf("/C", StringComparison.OrdinalIgnoreCase)
         If at < 0 Then Return 1
-        ' Redirections and pipes stay as they are; every other word is quoted for the shell.
-        Dim words = args.Skip(at + 1).Select(Function(a) If(a = ">" OrElse a = ">>" OrElse a = "|", a, "'" & a.Replace("\", "/").Replace("'", "'\''") & "'"))
+        line = line.Substring(at + 2).TrimStart()
+        ' As cmd does: a line starting with a quote loses that quote and the last one.
+        If line.StartsWith("""") AndAlso line.LastIndexOf(""""c) > 0 Then line = line.Substring(1).Remove(line.LastIndexOf(""""c) - 1, 1)
         Dim psi As New ProcessStartInfo("/bin/sh") With {.UseShellExecute = False, .RedirectStandardInput = True}
         Using p = Process.Start(psi)
-            p.StandardInput.WriteLine(String.Join(" ", words))
+            p.StandardInput.WriteLine(line.Replace("\", "/"))
             p.StandardInput.Close()
             p.WaitForExit()
             Return p.ExitCode

@@ -63,12 +63,15 @@ Public Class EngineCalls
 
     <Fact> Public Sub Job13_ResendsUnsentRecords()
         Licence()
-        Assert.Equal("send: True", Run("send", "00000001", Ymd, "01", "01", Amoxi, "weibgu=1", "repeat=1"))
+        ' A line without a dose, which the client does not take, before two medicines of one ingredient
+        Assert.Equal("send: True", Run("send", "00000001", Ymd, "01", "01", "900000091:아목시실린캡슐500mg:S00000009:0:3:5",
+                                       "900000081:아세트아미노펜정500mg:S00000008:1:3:3", "900000082:아세트아미노펜서방정650mg:S00000008:1:3:3", "weibgu=1", "repeat=1"))
         Assert.Equal("0", Value("SELECT dl_send FROM durlist"))
         Assert.Empty(Store("RX"))
         Assert.Equal("resend: True", Run("resend"))
         Assert.Equal("1", Value("SELECT dl_send FROM durlist"))
         Assert.Contains(vbTab & "MprscGrantNo=" & Ymd & "50001" & vbTab, Store("RX").Single())
+        Assert.Equal("900000082", Value("SELECT drl_yscode FROM durreasonlist"))
     End Sub
 
     <Fact> Public Sub Job14_ReportsANewbornsBirth()
@@ -123,11 +126,11 @@ Public Class EngineCalls
     End Sub
 
     <Fact> Public Sub Job18_UpdatesTheMasterTablesFromTheClientsDatabase()
-        Dim dur = Path.Combine(Path.GetTempPath(), "jaltetix-dur-" & Guid.NewGuid().ToString("N"))
+        Dim dur = Path.Combine(Path.GetTempPath(), "jaltetix dur-" & Guid.NewGuid().ToString("N")) ' a folder name with a space
         Directory.CreateDirectory(dur)
         File.Copy(Path.Combine(Bin, "sqlite3.exe"), Path.Combine(dur, "sqlite3.exe"))
-        Shell("chmod +x " & Path.Combine(dur, "sqlite3.exe") & " " & Path.Combine(Bin, "cmd.exe"))
-        Shell("sqlite3 " & Path.Combine(dur, "m.db") & " ""CREATE TABLE tbjbd43 (a); CREATE TABLE tbjbd44 (a); CREATE TABLE tbjbd47 (a); CREATE TABLE tbjbd48 (a); CREATE TABLE tbjbd52 (a); CREATE TABLE tbjbd55 (a); CREATE TABLE tbjbd56 (a); CREATE TABLE tbjbd63 (a); CREATE TABLE tbjbd46 (a,b,c,d,e,f); INSERT INTO tbjbd46 VALUES ('S00000001','S00000002','900000011','20200101','99991231','x');""")
+        Shell("chmod +x """ & Path.Combine(dur, "sqlite3.exe") & """ " & Path.Combine(Bin, "cmd.exe"))
+        Shell("sqlite3 """ & Path.Combine(dur, "m.db") & """ ""CREATE TABLE tbjbd43 (a); CREATE TABLE tbjbd44 (a); CREATE TABLE tbjbd47 (a); CREATE TABLE tbjbd48 (a); CREATE TABLE tbjbd52 (a); CREATE TABLE tbjbd55 (a); CREATE TABLE tbjbd56 (a); CREATE TABLE tbjbd63 (a); CREATE TABLE tbjbd46 (a,b,c,d,e,f); INSERT INTO tbjbd46 VALUES ('S00000001','S00000002','900000011','20200101','99991231','x');""")
         Environment.SetEnvironmentVariable("PATH", Bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Exec("INSERT INTO tbjbd46 (dur_cd_a) VALUES ('old')")
         Assert.Equal("update: True", Run("update", dur))

@@ -15,18 +15,19 @@ Public Class ListScreen
         Return Open(Of frmHiraDURList)()
     End Function
 
-    ''' <summary>Both patients listed on the DUR2 tab (a list of one row is neither printed nor saved).</summary>
+    ''' <summary>The one patient listed on the DUR2 tab (a list of one row is printed and saved too).</summary>
     Private Function Listed() As frmHiraDURList
-        Exec("INSERT INTO durlist (dl_saup, dl_weibgu, dl_chart, dl_jinchal, dl_ymd, dl_send, dl_suname) VALUES ('01','2','00000003','01','" & Ymd & "','1','이감염')")
         Dim f = OpenWithRows()
         f.chkAll.Checked = True
         f.cmdSearch.PerformClick()
-        Assert.Equal(2, f.sprDURList.Sheets(0).RowCount)
+        Assert.Equal(1, f.sprDURList.Sheets(0).RowCount)
         Return f
     End Function
 
     <Fact> Public Sub Job01_ListsBothTabsByChartAndForAll()
         Dim f = OpenWithRows()
+        Exec("INSERT INTO durreasonlist (drl_dlauto, drl_auto, drl_chart, drl_ymd, drl_type, drl_examtype, drl_level, drl_message, drl_reason) " &
+             "SELECT drl_dlauto, 2, drl_chart, drl_ymd, '6', 'L', 'B', '임부금기 메시지', '임신 아님' FROM durreasonlist")
         f.txtChart.Text = "1"
         Enter(f.txtChart)
         Assert.Equal("00000001", f.txtChart.Text)
@@ -36,6 +37,8 @@ Public Class ListScreen
         Assert.Equal({"00000001", "김성인", "처방전내 병용금기", "처방전내", "병용금기 메시지", "사유전송", "주치의 판단", "900000021"},
                      {dur2(1), dur2(3), dur2(12), dur2(13), dur2(14), dur2(15), dur2(16), dur2(18)})
         Assert.Equal("외래원외처방", dur2(7))
+        Dim second = Cells(f.sprDURList.Sheets(0), 1)
+        Assert.Equal({"처방전내 임부금기", "임부금기 메시지", "임신 아님"}, {second(12), second(14), second(16)})
         f.TabDur.SelectedTabIndex = 1
         f.chkAll.Checked = True
         f.cmdSearch.PerformClick()
@@ -81,7 +84,6 @@ Public Class ListScreen
             Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheetAt(0)
             Dim charts = Enumerable.Range(0, sheet.LastRowNum + 1).Select(Function(r) sheet.GetRow(r)?.GetCell(1)?.StringCellValue).ToList()
             Assert.Contains("00000001", charts)
-            Assert.Contains("00000003", charts)
         End Using
         File.Delete(target)
     End Sub

@@ -36,6 +36,8 @@ Public Class PharmacyScreen
         Sent("00000001", 50001, "600000001")
         Sent("00000003", 50002, "600000002")
         Exec("UPDATE durlist SET dl_pmchk = '2' WHERE dl_gyobu = 50002")
+        ' A dispensed record whose medicines are all discontinued
+        Exec("INSERT INTO durlist (dl_saup, dl_weibgu, dl_chart, dl_ymd, dl_send, dl_gyobu, dl_type, dl_pmchk) VALUES ('01','1','00000004','" & Ymd & "','1',50004,'01','2')")
         Dim f = Screen()
         Dim s = f.sprDURList.Sheets(0)
         Assert.Equal(1, s.RowCount)
@@ -48,6 +50,7 @@ Public Class PharmacyScreen
         Assert.True(CBool(s.Cells(0, 1).Value))
         List(f, True)
         Assert.Equal({"00000003", "ImageCellType"}, {s.Cells(0, 2).Text, s.Cells(0, 1).CellType.ToString()})
+        Assert.Equal({"00000004", ""}, {s.Cells(1, 2).Text, s.Cells(1, 12).Text})
         f.chk외래.Checked = True
         List(f, True)
         Assert.Equal(0, s.RowCount)
@@ -60,7 +63,10 @@ Public Class PharmacyScreen
         modMain.Startup()
         APPPATH = Bin
         Sent("00000001", 50001, "600000001")
-        Sent("00000003", 50002, "600000002")
+        Sent("00000002", 50002, "900000051") ' codeine for a child of five: an age limit (level B)
+        ' The child's earlier dispensing reason for it, which the check takes up again
+        Exec("INSERT INTO durmedi" & Left(Ymd, 4) & " (drm_chart, drm_ymd, drm_yscode, drm_type, drm_level, drm_preasoncd, drm_preason) " &
+             "VALUES ('00000002', '" & Format(Today.AddDays(-1), "yyyyMMdd") & "', '900000051', '1', 'B', 'T', '보호자 동의')")
         Dim f = Screen()
         Click(f.sprDURList, 1, 1)
         f.cmbEmployee.SelectedValue = "00"
@@ -73,6 +79,7 @@ Public Class PharmacyScreen
         Assert.Contains(vbTab & "AdminType=P" & vbTab, held)
         Assert.Contains(vbTab & "MprscGrantNo=" & Ymd & "50002" & vbTab, held)
         Assert.Equal(1, f.sprDURList.Sheets(0).RowCount)
+        If setup178 = "" Then Assert.Contains("보호자 동의", Store("RS").Single())
     End Sub
 
     <Fact> Public Sub Job06_CancelsOneRowAndABlockWithAReason()
@@ -118,6 +125,8 @@ Public Class PharmacyScreen
                                 End Sub)
         f.cmdEmployee.PerformClick()
         Assert.Equal("정약사", Value("SELECT emp_name FROM employee WHERE emp_code = '02' AND emp_meonheo = '77777'"))
+        Exec("UPDATE employee SET emp_eymd = '" & Ymd & "' WHERE emp_code = '02'") ' registered until today
+        f.dtpPmymd.Value = Now ' the picker's own value, with the time of day
         Raise(f.cmbEmployee, "OnDropDown", EventArgs.Empty)
         f.cmbEmployee.SelectedValue = "02"
         Menu(f, 0, "선택")

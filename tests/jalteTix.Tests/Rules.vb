@@ -41,6 +41,26 @@ Public Class Rules
         Assert.Equal(If(refusal = "", {}, {refusal}), Shown.ToArray())
     End Sub
 
+    <Fact> Public Sub ReasonCodesOfAnInpatientDefaultToT()
+        dlR.Weibgu = "1 "
+        Dim f = ReasonDialog("7")
+        Click(f.sprDurResult, 0, 0)
+        dlR.Weibgu = ""
+        Assert.StartsWith("T ", f.cmbReasonCD.Text)
+    End Sub
+
+    <Fact> Public Sub NamesWithAnApostropheAreSavedAsWritten()
+        Licence()
+        Exec("UPDATE wj SET wj_suname = 'O''Brien' WHERE wj_chart = '00000001'")
+        Exec("UPDATE doctor SET doctor_myung = 'D''Souza'")
+        Dim wort = "900000091:St. John's Wort:S00000009:1:3:5"
+        Assert.Equal("send: True", Run("send", "00000001", Ymd, "01", "01", wort, "weibgu=1", "repeat=1"))
+        Assert.Equal("resend: True", Run("resend"))
+        Assert.Equal("send: True", Run("send", "00000001", Ymd, "01", "01", wort, "weibgu=1"))
+        Assert.Equal("O'Brien D'Souza 1", Value("SELECT CONCAT_WS(' ', dl_suname, dl_docname, dl_send) FROM durlist"))
+        Assert.Equal("St. John's Wort", Value("SELECT drm_ysmyung FROM durmedi" & Left(Ymd, 4)))
+    End Sub
+
     <Fact> Public Sub LevelCIsRefused()
         Licence()
         Assert.Equal("send: False", Run("send", "00000001", Ymd, "01", "02", "900000031:케토롤락정:S00000003:1:3:3", "900000041:아스피린정500mg:S00000004:1:3:3"))
