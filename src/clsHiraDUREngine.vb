@@ -2355,6 +2355,7 @@ L0:
         End Select
 
 L5:
+        MsgBox("`" & Err.Number & " " & Err.Description & "`", MsgBoxStyle.Critical, "DUR 고객센터 (☎1644-2000)")
         On Error GoTo 0
         HIRADURBirthInfo = False
     End Function

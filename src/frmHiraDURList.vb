@@ -134,6 +134,8 @@ Public Class frmHiraDURList
             DurListSheet.Protect = True
         Catch ex As Exception
             modCommon.ErrLog2(ex.Message, True)
+        Finally
+            Sp.Dispose()
         End Try
 
     End Sub
@@ -144,7 +146,12 @@ Public Class frmHiraDURList
     Private Sub PrinterSet()
 
         Dim Pdialog As New PrintDialog()
-        Pdialog.ShowDialog()
+        ' The printer chosen here prints the list.
+        If Pdialog.ShowDialog() = DialogResult.OK Then
+            For Each sheet As FarPoint.Win.Spread.SheetView In sprDURList.Sheets
+                sheet.PrintInfo.Printer = Pdialog.PrinterSettings.PrinterName
+            Next
+        End If
 
     End Sub
 
@@ -281,6 +288,9 @@ Public Class frmHiraDURList
         Dim sSymd As String = ""
         Dim sEymd As String = ""
         Dim notSend As Boolean = chkNotSend.Checked
+
+        ' The bar shows while rows load; a search clicked again meanwhile (DoEvents) is ignored.
+        If Bar.Visible Then Exit Sub
 
         ' Only the first two characters of the combo text are used as the business unit code.
         sSaup = Strings.Left(cmbSaup.Text, 2)

@@ -1280,7 +1280,7 @@ Module modHiraDUREngine
         drlReadFromRs = odlR
     End Function
 
-    Public Sub drlRecordClear(ByVal drlR As durReaonListRecord)
+    Public Sub drlRecordClear(ByRef drlR As durReaonListRecord)
         drlR.dlAuto = 0
         drlR.Auto = 0
         drlR.jyAuto = 0
@@ -1818,7 +1818,7 @@ Module modHiraDUREngine
         End Select
     End Function
 
-    Public Sub drmRecordClear(ByVal drmR As durMediRecord)
+    Public Sub drmRecordClear(ByRef drmR As durMediRecord)
         drmR.dlAuto = 0
         drmR.Auto = 0
         drmR.Chart = ""

@@ -381,11 +381,12 @@ Namespace FarPoint.Win.Spread
             Return True
         End Function
 
-        ''' <summary>Prints a sheet (-1: the active one) to the default printer, its PrintInfo header on every page.</summary>
+        ''' <summary>Prints a sheet (-1: the active one) to its PrintInfo printer, its PrintInfo header on every page.</summary>
         Public Sub PrintSheet(sheet As Integer)
             Dim sv = If(sheet < 0, ActiveSheet, Sheets(sheet))
             Using doc As New PrintDocument
                 doc.DocumentName = sv.SheetName
+                If sv.PrintInfo.Printer <> "" Then doc.PrinterSettings.PrinterName = sv.PrintInfo.Printer
                 If sv.PrintInfo.Orientation = PrintOrientation.Landscape Then
                     If Type.GetType("Mono.Runtime") Is Nothing Then
                         doc.DefaultPageSettings.Landscape = True

@@ -246,6 +246,8 @@ Namespace FarPoint.Win.Spread
     ''' <summary>How PrintSheet prints: header codes, orientation, margins (hundredths of an inch), shrink to page width.</summary>
     Public Class PrintInfo
         Public Property Header As String = ""
+        ''' <summary>The printer's name; empty: the default printer.</summary>
+        Public Property Printer As String = ""
         Public Property Orientation As PrintOrientation
         Public Property ShowBorder As Boolean = True
         Public Property ShowShadows As Boolean
