@@ -1,8 +1,8 @@
-' Patient search from both screens (job 8) and the reason manager opened from the DUR result dialog (job 11).
+' Patient search from both screens and the reason manager opened from the DUR result dialog.
 Public Class Dialogs
     Inherits TestBase
 
-    <Fact> Public Sub Job08_FindsAPatientByNameFromBothScreens()
+    <Fact> Public Sub FindsAPatientByNameFromBothScreens()
         OnDialog("frmSeek", Sub(d)
                                 All(Of DevComponents.DotNetBar.Controls.TextBoxX)(d).Single().Text = "감염"
                                 Button(d, "조회").PerformClick()
@@ -21,7 +21,7 @@ Public Class Dialogs
         Assert.Empty(Shown)
     End Sub
 
-    <Fact> Public Sub Job11_ReasonManagerSavesDeletesListsAndOffersRecentReasons()
+    <Fact> Public Sub ReasonManagerSavesDeletesListsAndOffersRecentReasons()
         Exec("INSERT INTO durreasonlist (drl_dlauto, drl_auto, drl_ymd, drl_level, drl_reasoncd, drl_reason) VALUES (1, 1, '" & Ymd & "', 'B', 'T', '최근 사유'), (2, 1, '20000101', 'B', 'T', '오래된 사유')")
         Exec("INSERT INTO br (br_code, br_myung) VALUES ('5102', '지울 사유')")
         Dim recent As String() = Nothing, listed As String() = Nothing

@@ -1,4 +1,4 @@
-' The DUR engine calls as the start (modMain) makes them: jobs 9 to 19.
+' The DUR engine calls as the start (modMain) makes them.
 Public Class EngineCalls
     Inherits TestBase
 
@@ -20,7 +20,7 @@ Public Class EngineCalls
     End Sub
 
     <Theory, InlineData("send"), InlineData("send:2017"), InlineData("send:2"), InlineData("send:2017cls")>
-    Public Sub Job09_ChecksAndSendsAPrescription(job As String)
+    Public Sub ChecksAndSendsAPrescription(job As String)
         Licence()
         OnDialog(Of frmHiraDurReason)(AddressOf GiveReasons)
         Assert.Equal("send: True", Run(job, "00000001", Ymd, "01", "02", Simva, Itra))
@@ -33,7 +33,7 @@ Public Class EngineCalls
         Assert.Empty(Shown)
     End Sub
 
-    <Fact> Public Sub Job10_ReasonDialogSendsReasonsAndExcludesAnInfoMedicine()
+    <Fact> Public Sub ReasonDialogSendsReasonsAndExcludesAnInfoMedicine()
         Licence()
         OnDialog(Of frmHiraDurReason)(Sub(d)
                                           Dim s = d.sprDurResult.Sheets(0)
@@ -48,7 +48,7 @@ Public Class EngineCalls
         Assert.Equal({"0", "20"}, Rows("SELECT drl_type FROM durreasonlist ORDER BY drl_auto").Cast(Of DataRow).Select(Function(r) r(0) & ""))
     End Sub
 
-    <Fact> Public Sub Job12_CancelsThePatientsChecksOverAPeriod()
+    <Fact> Public Sub CancelsThePatientsChecksOverAPeriod()
         Licence()
         Run("send", "00000001", Ymd, "01", "02", Amoxi)
         Assert.Single(Store("RX"))
@@ -61,7 +61,7 @@ Public Class EngineCalls
         Assert.Empty(Store("RX"))
     End Sub
 
-    <Fact> Public Sub Job13_ResendsUnsentRecords()
+    <Fact> Public Sub ResendsUnsentRecords()
         Licence()
         ' A line without a dose, which the client does not take, before two medicines of one ingredient
         Assert.Equal("send: True", Run("send", "00000001", Ymd, "01", "01", "900000091:아목시실린캡슐500mg:S00000009:0:3:5",
@@ -74,7 +74,7 @@ Public Class EngineCalls
         Assert.Equal("900000082", Value("SELECT drl_yscode FROM durreasonlist"))
     End Sub
 
-    <Fact> Public Sub Job14_ReportsANewbornsBirth()
+    <Fact> Public Sub ReportsANewbornsBirth()
         Licence()
         OnDialog(Of frmHiraDURBirthInfo)(Sub(d)
                                              d.txtBirthTime.Text = "143025"
@@ -89,7 +89,7 @@ Public Class EngineCalls
         Assert.Equal({"신생아 출생신고가 완료되었습니다.!!"}, Shown)
     End Sub
 
-    <Fact> Public Sub Job15_ChecksAParticularDiseasePatient()
+    <Fact> Public Sub ChecksAParticularDiseasePatient()
         Licence()
         Dim listed = ""
         OnDialog(Of frmHiraDurReason)(Sub(d)
@@ -103,14 +103,14 @@ Public Class EngineCalls
         Assert.Equal({"감염병 관련 대상자가 아닙니다.!!"}, Shown)
     End Sub
 
-    <Fact> Public Sub Job16_ShowsMedicineInformation()
+    <Fact> Public Sub ShowsMedicineInformation()
         Assert.Equal("medinfo: True", Run("medinfo", "900000011"))
         Dim info = Shown.Single()
         Assert.Contains("약품명 : 심바스타틴정20mg", info)
         Assert.Contains("병용금기(B) : 이트라코나졸", info)
     End Sub
 
-    <Fact> Public Sub Job17_SyncReloadsTheClientsMasterData()
+    <Fact> Public Sub SyncReloadsTheClientsMasterData()
         Dim rules = Path.Combine(Bin, "HiraDurRules.txt"), kept = File.ReadAllText(rules)
         Try
             Run("medinfo", "900000011")
@@ -125,7 +125,7 @@ Public Class EngineCalls
         End Try
     End Sub
 
-    <Fact> Public Sub Job18_UpdatesTheMasterTablesFromTheClientsDatabase()
+    <Fact> Public Sub UpdatesTheMasterTablesFromTheClientsDatabase()
         Dim dur = Path.Combine(Path.GetTempPath(), "jaltetix dur-" & Guid.NewGuid().ToString("N")) ' a folder name with a space
         Directory.CreateDirectory(dur)
         File.Copy(Path.Combine(Bin, "sqlite3.exe"), Path.Combine(dur, "sqlite3.exe"))
@@ -144,7 +144,7 @@ Public Class EngineCalls
         End Using
     End Sub
 
-    <Fact> Public Sub Job19_PrescriptionReasonDialogGivesTheTypedReason()
+    <Fact> Public Sub PrescriptionReasonDialogGivesTheTypedReason()
         OnDialog(Of frmHiraDUREngine)(Sub(d)
                                           d.txtReason.Text = "  환자 요청  "
                                           d.cmdOk.PerformClick()

@@ -1,4 +1,4 @@
-' The DUR history screen (frmHiraDURList) as the start opens it: jobs 1, 2, 3 and its refusals.
+' The DUR history screen (frmHiraDURList) as the start opens it: search, print, workbook and its refusals.
 Public Class ListScreen
     Inherits TestBase
 
@@ -24,7 +24,7 @@ Public Class ListScreen
         Return f
     End Function
 
-    <Fact> Public Sub Job01_ListsBothTabsByChartAndForAll()
+    <Fact> Public Sub ListsBothTabsByChartAndForAll()
         Dim f = OpenWithRows()
         Exec("INSERT INTO durreasonlist (drl_dlauto, drl_auto, drl_chart, drl_ymd, drl_type, drl_examtype, drl_level, drl_message, drl_reason) " &
              "SELECT drl_dlauto, 2, drl_chart, drl_ymd, '6', 'L', 'B', '임부금기 메시지', '임신 아님' FROM durreasonlist")
@@ -48,7 +48,7 @@ Public Class ListScreen
         Assert.Empty(Shown)
     End Sub
 
-    <Fact> Public Sub Job02_PrintsToThePdfPrinterAndOpensPrinterSetup()
+    <Fact> Public Sub PrintsToThePdfPrinterAndOpensPrinterSetup()
         Dim f = Listed()
         Dim printer = ""
         OnDialog("DialogForm", Sub(d)
@@ -71,7 +71,7 @@ Public Class ListScreen
         Assert.StartsWith("%PDF", File.ReadAllText(pdf.FullName).Substring(0, 4))
     End Sub
 
-    <Fact> Public Sub Job03_SavesTheListAsAWorkbook()
+    <Fact> Public Sub SavesTheListAsAWorkbook()
         Dim f = Listed()
         Dim target = Path.Combine(Path.GetTempPath(), "jaltetix-" & Guid.NewGuid().ToString("N") & ".xls")
         OnDialog("DialogForm", Sub(d)

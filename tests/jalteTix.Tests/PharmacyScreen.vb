@@ -1,10 +1,9 @@
-' The pharmacy screen (frmHiraDURPhamacy) as the start opens it: jobs 4, 5, 6 and 7.
+' The pharmacy screen (frmHiraDURPhamacy) as the start opens it: list, send, cancel and pharmacist.
 Public Class PharmacyScreen
     Inherits TestBase
 
     ''' <summary>An inpatient prescription checked and sent today (durlist and its medicine), not yet dispensed.</summary>
     Private Shared Sub Sent(chart As String, gyobu As Integer, medicine As String)
-        Dim auto = 0
         Exec("CREATE TABLE IF NOT EXISTS durmedi" & Left(Ymd, 4) & " LIKE durmedi")
         Exec("INSERT INTO durlist (dl_saup, dl_weibgu, dl_chart, dl_yuhyung, dl_jinchal, dl_ymd, dl_send, dl_gyobu, dl_admintype, dl_suname, dl_type, dl_docname, dl_meonheo, dl_medcount, dl_ilsu) " &
              "VALUES ('01','1','" & chart & "','04','01','" & Ymd & "','1'," & gyobu & ",'M','환자" & chart & "','01','김의사','12345',1,5)")
@@ -32,7 +31,7 @@ Public Class PharmacyScreen
         f.sprDURList.ContextMenuStrip.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = item).PerformClick()
     End Sub
 
-    <Fact> Public Sub Job04_ListsByStateAndTicksByClickAndMenu()
+    <Fact> Public Sub ListsByStateAndTicksByClickAndMenu()
         Sent("00000001", 50001, "600000001")
         Sent("00000003", 50002, "600000002")
         Exec("UPDATE durlist SET dl_pmchk = '2' WHERE dl_gyobu = 50002")
@@ -57,7 +56,7 @@ Public Class PharmacyScreen
     End Sub
 
     <Theory, InlineData(""), InlineData("Y")>
-    Public Sub Job05_SendsTheDispensingCheckOfTickedRows(setup178 As String)
+    Public Sub SendsTheDispensingCheckOfTickedRows(setup178 As String)
         Licence()
         Exec("INSERT INTO setup VALUES ('00','178','" & setup178 & "')")
         modMain.Startup()
@@ -82,7 +81,7 @@ Public Class PharmacyScreen
         If setup178 = "" Then Assert.Contains("보호자 동의", Store("RS").Single())
     End Sub
 
-    <Fact> Public Sub Job06_CancelsOneRowAndABlockWithAReason()
+    <Fact> Public Sub CancelsOneRowAndABlockWithAReason()
         Licence()
         Sent("00000001", 50001, "600000001")
         Sent("00000003", 50002, "600000002")
@@ -112,7 +111,7 @@ Public Class PharmacyScreen
         Assert.Empty(Shown)
     End Sub
 
-    <Fact> Public Sub Job07_RegistersAPharmacistAndPicksHimForTheSend()
+    <Fact> Public Sub RegistersAPharmacistAndPicksHimForTheSend()
         Licence()
         Sent("00000001", 50001, "600000001")
         Dim f = Screen()

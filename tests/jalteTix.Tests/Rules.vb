@@ -1,4 +1,4 @@
-' The rules and error paths the jobs rest on.
+' The rules and error paths the screens and engine calls rest on.
 
 Public Class Rules
     Inherits TestBase
