@@ -207,7 +207,7 @@ Public Class frmHiraDURList
 
         txtChart.Text = Trim(Chart)
         ' If the chart matches several rows, only the first name is shown.
-        lblSuname.Text = Trim(CType(sRow(0)("wj_suname") & "", String))
+        lblSuname.Text = Trim(sRow(0)("wj_suname") & "")
         rs = Nothing
         Return True
 
@@ -369,7 +369,7 @@ Public Class frmHiraDURList
                                  Optional notSended As Boolean = False) As Boolean
 
         Dim rs As DataTable
-        Dim strSodt As String
+        Dim strSql As String
 
         Dim sql As String
         Dim Rrs As DataTable
@@ -380,36 +380,36 @@ Public Class frmHiraDURList
         Dim dlRecord As durListRecord
         Dim drlRecord As durReaonListRecord
 
-        strSodt = " SELECT a.*, b.doctor_myung FROM durlist a, doctor b "
-        strSodt = strSodt & vbCrLf & " WHERE a.dl_jinchal = b.doctor_code  "
+        strSql = " SELECT a.*, b.doctor_myung FROM durlist a, doctor b "
+        strSql = strSql & vbCrLf & " WHERE a.dl_jinchal = b.doctor_code  "
 
         ' Keeps a row only if its doctor had started by the visit date and either has no stop date
         ' (empty string) or stopped on or after it. Rows whose doctor was not active that day are
         ' dropped.
-        strSodt = strSodt & vbCrLf & " AND (( b.doctor_jungji = '' AND b.doctor_ymd <= a.dl_ymd ) "
-        strSodt = strSodt & vbCrLf & " OR ( b.doctor_jungji <> '' AND b.doctor_ymd <= a.dl_ymd AND b.doctor_jungji >=a.dl_ymd )) "
+        strSql = strSql & vbCrLf & " AND (( b.doctor_jungji = '' AND b.doctor_ymd <= a.dl_ymd ) "
+        strSql = strSql & vbCrLf & " OR ( b.doctor_jungji <> '' AND b.doctor_ymd <= a.dl_ymd AND b.doctor_jungji >=a.dl_ymd )) "
 
-        strSodt = strSodt & vbCrLf & " AND a.dl_saup = '" & SqlText(Saup) & "' "
-        strSodt = strSodt & vbCrLf & " AND a.dl_weibgu = '" & SqlText(Weibgu) & "' "
-        strSodt = strSodt & vbCrLf & " AND a.dl_ymd >= '" & SqlText(Symd) & "' "
-        strSodt = strSodt & vbCrLf & " AND a.dl_ymd <= '" & SqlText(Eymd) & "' "
+        strSql = strSql & vbCrLf & " AND a.dl_saup = '" & SqlText(Saup) & "' "
+        strSql = strSql & vbCrLf & " AND a.dl_weibgu = '" & SqlText(Weibgu) & "' "
+        strSql = strSql & vbCrLf & " AND a.dl_ymd >= '" & SqlText(Symd) & "' "
+        strSql = strSql & vbCrLf & " AND a.dl_ymd <= '" & SqlText(Eymd) & "' "
 
         If Trim(sChart) <> "" Then
-            strSodt = strSodt & vbCrLf & " AND a.dl_chart = '" & SqlText(sChart) & "' "
+            strSql = strSql & vbCrLf & " AND a.dl_chart = '" & SqlText(sChart) & "' "
         End If
 
         ' The checkbox switches between two disjoint sets: unsent rows only when checked, rows
         ' with dl_send '1' only when unchecked. The two are never listed together.
         If notSended Then
-            strSodt += " AND a.dl_send <> '1' "
+            strSql += " AND a.dl_send <> '1' "
         Else
-            strSodt += " AND a.dl_send = '1' "
+            strSql += " AND a.dl_send = '1' "
         End If
         ' Rows with dl_dc '1' are left out in both modes.
-        strSodt += vbCrLf & " AND a.dl_dc <> '1' "
-        strSodt += vbCrLf & " ORDER BY a.dl_ymd ASC, a.dl_chart ASC, a.dl_yuhyung ASC, a.dl_jinchal ASC "
+        strSql += vbCrLf & " AND a.dl_dc <> '1' "
+        strSql += vbCrLf & " ORDER BY a.dl_ymd ASC, a.dl_chart ASC, a.dl_yuhyung ASC, a.dl_jinchal ASC "
 
-        rs = My_SELECT(myCon, strSodt, "")
+        rs = My_SELECT(myCon, strSql, "")
 
         If rs.Rows.Count = 0 Then
             rs = Nothing
@@ -568,30 +568,30 @@ Public Class frmHiraDURList
                               ByVal sChart As String) As Boolean
 
         Dim rs As DataTable
-        Dim strSodt As String
+        Dim strSql As String
 
         Dim RowPoint As Integer = 0
 
         ' The inner join to wj drops reasons whose chart has no patient record.
-        strSodt = "SELECT b.doctor_myung, w.wj_jumin, w.wj_enctype, a.* FROM wj w, durreason a, doctor b"
-        strSodt = strSodt & vbCrLf & " WHERE a.durr_chart = w.wj_chart "
-        strSodt = strSodt & vbCrLf & " AND a.durr_jinchal = b.doctor_code "
+        strSql = "SELECT b.doctor_myung, w.wj_jumin, w.wj_enctype, a.* FROM wj w, durreason a, doctor b"
+        strSql = strSql & vbCrLf & " WHERE a.durr_chart = w.wj_chart "
+        strSql = strSql & vbCrLf & " AND a.durr_jinchal = b.doctor_code "
 
-        strSodt = strSodt & vbCrLf & " AND (( b.doctor_jungji = '' AND b.doctor_ymd <= a.durr_ymd )"
-        strSodt = strSodt & vbCrLf & vbTab & vbTab & vbTab & "OR ( b.doctor_jungji <> '' AND b.doctor_ymd <= a.durr_ymd AND b.doctor_jungji >=a.durr_ymd ))"
+        strSql = strSql & vbCrLf & " AND (( b.doctor_jungji = '' AND b.doctor_ymd <= a.durr_ymd )"
+        strSql = strSql & vbCrLf & vbTab & vbTab & vbTab & "OR ( b.doctor_jungji <> '' AND b.doctor_ymd <= a.durr_ymd AND b.doctor_jungji >=a.durr_ymd ))"
 
-        strSodt = strSodt & vbCrLf & "  AND a.durr_saup = '" & SqlText(Saup) & "' "
-        strSodt = strSodt & vbCrLf & "  AND a.durr_weibgu = '" & SqlText(Weibgu) & "' "
-        strSodt = strSodt & vbCrLf & "  AND a.durr_ymd >= '" & SqlText(Symd) & "' "
-        strSodt = strSodt & vbCrLf & "  AND a.durr_ymd <= '" & SqlText(Eymd) & "' "
+        strSql = strSql & vbCrLf & "  AND a.durr_saup = '" & SqlText(Saup) & "' "
+        strSql = strSql & vbCrLf & "  AND a.durr_weibgu = '" & SqlText(Weibgu) & "' "
+        strSql = strSql & vbCrLf & "  AND a.durr_ymd >= '" & SqlText(Symd) & "' "
+        strSql = strSql & vbCrLf & "  AND a.durr_ymd <= '" & SqlText(Eymd) & "' "
 
         If Trim(sChart) <> "" Then
-            strSodt = strSodt & vbCrLf & "  AND a.durr_chart = '" & SqlText(sChart) & "' "
+            strSql = strSql & vbCrLf & "  AND a.durr_chart = '" & SqlText(sChart) & "' "
         End If
 
-        strSodt = strSodt & vbCrLf & "  ORDER BY a.durr_ymd ASC, a.durr_chart ASC, a.durr_yuhyung ASC, a.durr_jinchal ASC "
+        strSql = strSql & vbCrLf & "  ORDER BY a.durr_ymd ASC, a.durr_chart ASC, a.durr_yuhyung ASC, a.durr_jinchal ASC "
 
-        rs = My_SELECT(myCon, strSodt, "")
+        rs = My_SELECT(myCon, strSql, "")
 
         If rs.Rows.Count = 0 Then
             rs = Nothing

@@ -19,7 +19,6 @@ Partial Public Class frmHiraDURPhamacy
 
     Public Sub SetActiveCell_Rclick(ByVal Spread As FarPoint.Win.Spread.FpSpread, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
         '  스프레드 1건 이상 선택된 경우 오른쪽 버튼 클릭시 헤더를 제외한  셀 활성화
-        Dim SpreadIsMultiSelect As Boolean = False
         If e.Button = MouseButtons.Right And e.ColumnHeader = False Then
             With Spread.ActiveSheet
                 ' Right click moves the active cell only with no selection or a single selected
@@ -86,20 +85,20 @@ Partial Public Class frmHiraDURPhamacy
 
     Private Function blockDurPhamacyCancel() As Boolean
         Dim Rtn As Boolean = False
-        Dim MIsYYMM As String = ""
-        Dim MIsOrder As String = ""
+        Dim Reason As String = ""
+        Dim reasonCD As String = ""
         ' If no reason is chosen, nothing is sent and False keeps the list from reloading.
-        If durCancelReasonSelect("", "", MIsOrder, MIsYYMM) = False Then
+        If durCancelReasonSelect("", "", reasonCD, Reason) = False Then
             Msg("사유전송을 취소하였습니다.!!")
             Return False
         End If
 
-        Dim tWorkYYMM As String = yangbangSaupSeek()
-        Dim cDur As New CsDUR
-        cDur.HIRADURCOMIniSave(tWorkYYMM)
-        ' Passing True makes this throw when the HiraDur.Client ProgID is not registered.
-        Dim Spin As IHIRAClient = CType(CreateObject("HiraDur.Client"), IHIRAClient)
-        Dim dblMIsKey As Double = 0
+        Dim saup As String = yangbangSaupSeek()
+        Dim dur As New CsDUR
+        dur.HIRADURCOMIniSave(saup)
+        ' CreateObject throws when the HiraDur.Client ProgID is not registered.
+        Dim durClient As IHIRAClient = CreateObject("HiraDur.Client")
+        Dim dlAuto As Double = 0
         Dim intRow As Integer
         Rtn = False
         With sprDURList.Sheets(0)
@@ -108,13 +107,13 @@ Partial Public Class frmHiraDURPhamacy
                     ' Only rows whose column 1 shows an image cell, with a numeric nonzero key in
                     ' column 22 and tag "2" in column 24, are sent for cancellation.
                     If .Cells(intRow, 1).CellType.ToString() = "ImageCellType" Then
-                        dblMIsKey = 0
-                        If IsNumeric(.Cells(intRow, 22).Text) Then dblMIsKey = CDec(.Cells(intRow, 22).Text)
-                        If dblMIsKey <> 0 Then
-                            If Trim(Trim(.Cells(intRow, 24).Tag)) = "2" Then
+                        dlAuto = 0
+                        If IsNumeric(.Cells(intRow, 22).Text) Then dlAuto = CDec(.Cells(intRow, 22).Text)
+                        If dlAuto <> 0 Then
+                            If Trim(.Cells(intRow, 24).Tag) = "2" Then
                                 ' Rtn becomes True if any one row is cancelled, so the list
                                 ' reloads even when other rows fail.
-                                If oneDurPhamacyCancel(Spin, dblMIsKey, MIsOrder, MIsYYMM) = True Then Rtn = True
+                                If oneDurPhamacyCancel(durClient, dlAuto, reasonCD, Reason) = True Then Rtn = True
 
                             End If
                         End If
@@ -122,7 +121,7 @@ Partial Public Class frmHiraDURPhamacy
                 End If
             Next intRow
         End With
-        If Spin Is Nothing = False Then Spin = Nothing
+        If durClient Is Nothing = False Then durClient = Nothing
         Return Rtn
 
     End Function

@@ -74,15 +74,11 @@ Partial Public Class frmHiraDURPhamacy
     Private Sub employeeSetting()
 
         Dim tYmd As String
-        Dim tCode As String
         Dim tSaup As String
         Dim tName As String
         Dim tEmployee As String
-        Dim tSql As String
-        Dim tDt As DataTable
 
 
-        tCode = ""
         tName = ""
 
         tSaup = Microsoft.VisualBasic.Left(cmbSaup.Text, 2)

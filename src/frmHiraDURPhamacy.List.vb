@@ -193,16 +193,16 @@ Partial Public Class frmHiraDURPhamacy
                     ' okCheck image, so ticking and block selection skip it.
                     If nProcess = "0" Then
 
-                        Dim checkList As New FarPoint.Win.Spread.CellType.CheckBoxCellType
+                        Dim checkCell As New FarPoint.Win.Spread.CellType.CheckBoxCellType
 
-                        .Cells(sw_Row, 1).CellType = checkList
+                        .Cells(sw_Row, 1).CellType = checkCell
                         .Cells(sw_Row, 1).Value = False
 
                     Else
 
-                        Dim imageList As New FarPoint.Win.Spread.CellType.ImageCellType
+                        Dim imageCell As New FarPoint.Win.Spread.CellType.ImageCellType
 
-                        .Cells(sw_Row, 1).CellType = imageList
+                        .Cells(sw_Row, 1).CellType = imageCell
                         .Cells(sw_Row, 1).Value = My.Resources.okCheck
 
                     End If
@@ -706,7 +706,7 @@ Partial Public Class frmHiraDURPhamacy
 
     End Sub
 
-    Private Sub txtChart_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtChart.KeyDown
+    Private Sub txtChart_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtChart.KeyDown
 
         Dim Chart As String
 

@@ -60,7 +60,7 @@ Partial Public Class frmHiraDURPhamacy
         pnlJogun.Enabled = nEnabled
         sprDURList.Enabled = nEnabled
     End Sub
-    Private Sub cmdDurSend_Click_Click(sender As Object, e As EventArgs) Handles cmdDurSend.Click
+    Private Sub cmdDurSend_Click(sender As Object, e As EventArgs) Handles cmdDurSend.Click
         If sendDurPhamacy() = True Then
             listLoad()
         End If
@@ -97,7 +97,7 @@ Partial Public Class frmHiraDURPhamacy
 
         Dim Row As Integer
         Dim dlAuto As Double
-        Dim ioChk As String
+        Dim pmChk As String
         Dim MaxRow As Integer
 
 
@@ -134,8 +134,8 @@ Partial Public Class frmHiraDURPhamacy
 
         ' DUR Engine Start
         Dim durClient As HiraDur.IHIRAClient = CreateObject("HiraDur.Client")
-        ' The engine objects are created once and shared by every row; with throwOnError True an
-        ' unregistered ProgID throws here, before the screen is disabled.
+        ' The engine objects are created once and shared by every row; an unregistered ProgID
+        ' throws here, before the screen is disabled.
         Dim durPres As HiraDur.IHIRAPrescription = CreateObject("HiraDur.Prescription")
         Dim durRltSet As HiraDur.IHIRAResultSet = CreateObject("HiraDur.ResultSet")
 
@@ -155,14 +155,14 @@ Partial Public Class frmHiraDURPhamacy
                 ' Only rows whose column 1 holds a checkbox cell are candidates; other rows still
                 ' advance the progress bar.
                 If .Cells(Row, 1).CellType.ToString = "CheckBoxCellType" Then
-                    ioChk = "0"
+                    pmChk = "0"
 
                     If .Cells(Row, 24).Value = True Then
-                        ioChk = "2"
+                        pmChk = "2"
                     End If
                     ' A row is sent only when its column 1 box is ticked and column 24 is not
                     ' true.
-                    If Not (.Cells(Row, 1).Value = False Or Trim(ioChk) = "2") Then
+                    If Not (.Cells(Row, 1).Value = False Or Trim(pmChk) = "2") Then
                         dlAuto = 0
                         If IsNumeric(.Cells(Row, 22).Text) Then
                             dlAuto = CDec(.Cells(Row, 22).Text)
@@ -215,10 +215,10 @@ Partial Public Class frmHiraDURPhamacy
 
     Private Sub txtChart_ButtonCustomClick(sender As Object, e As EventArgs) Handles txtChart.ButtonCustomClick
 
-        Dim CName As String
-        CName = injukSeekCall("수진자명", "")
-        If Trim(CName) <> "" Then
-            If wjSeek(CName) = True Then
+        Dim Chart As String
+        Chart = injukSeekCall("수진자명", "")
+        If Trim(Chart) <> "" Then
+            If wjSeek(Chart) = True Then
                 cmdCancel.Focus()
             End If
         End If
