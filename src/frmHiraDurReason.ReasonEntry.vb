@@ -132,13 +132,13 @@ Partial Public Class frmHiraDurReason
     Private Sub cmbCReasonCD_SelectedValueChanged(sender As Object,
                                                   e As EventArgs) _
                                                   Handles cmbCReasonCD.SelectedValueChanged
-        Dim rTmp As String
-        rTmp = Trim(cmbCReasonCD.Text)
+        Dim comboText As String
+        comboText = Trim(cmbCReasonCD.Text)
         ' The first character of the combo text is the code; the rest is the description.
         cmbCReasonCD.Width = 852
-        lblCReasonName.Text = reasonNameSeekC(Strings.Left(rTmp, 1))
+        lblCReasonName.Text = reasonNameSeekC(Strings.Left(comboText, 1))
         ''text입력선택 시 text입력필드 포커스잡아준다.
-        Select Case UCase(Strings.Left(rTmp, 1))
+        Select Case UCase(Strings.Left(comboText, 1))
             ' Code "E" opens free text. When the prescribing reason code starts with "T", the text
             ' box is left as it is.
             Case "E"
@@ -150,7 +150,7 @@ Partial Public Class frmHiraDurReason
             Case Else
                 txtCReason.Enabled = False
                 ' For any other code, the claim reason text is just the code letter.
-                txtCReason.Text = Strings.Left(rTmp, 1)
+                txtCReason.Text = Strings.Left(comboText, 1)
         End Select
     End Sub
 
@@ -164,13 +164,11 @@ Partial Public Class frmHiraDurReason
     End Sub
 
     Private Sub reasonCdClicked()
-        Dim rTmp As String
-        Dim rhCD As String
+        Dim comboText As String
 
-        rTmp = Trim(cmbReasonCD.Text)
-        rhCD = UCase(rTmp)
+        comboText = Trim(cmbReasonCD.Text)
         '''text입력선택 시 text입력필드 포커스잡아준다.
-        If rhCD = "TEXT입력" Then
+        If UCase(comboText) = "TEXT입력" Then
             cmbReason.Enabled = True
             cmbReason.Text = ""
             cmbReason.Focus()
@@ -179,8 +177,8 @@ Partial Public Class frmHiraDurReason
         cmbReasonCD.Width = 852
         ' The combo text is expected as "<code letter> <text>". The reason text is taken from the
         ' third character on, so "A 사유" gives "사유".
-        lblReasonName.Text = reasonNameSeek(Strings.Left(rTmp, 1))
-        Select Case UCase(Strings.Left(rTmp, 1))
+        lblReasonName.Text = reasonNameSeek(Strings.Left(comboText, 1))
+        Select Case UCase(Strings.Left(comboText, 1))
             Case "T"
                 cmbReason.Enabled = True
                 cmbReason.Text = ""
@@ -196,7 +194,7 @@ Partial Public Class frmHiraDurReason
                 End Select
             Case Else
                 cmbReason.Enabled = False
-                cmbReason.Text = Trim(Strings.Mid(rTmp, 3))
+                cmbReason.Text = Trim(Strings.Mid(comboText, 3))
                 Select Case Trim(durRlt2(nIndex).Type)
                     Case "5" ''병용금기
                         If Trim(Strings.Left(cmbCReasonCD.Text, 1)) = "E" Then
@@ -361,13 +359,13 @@ Partial Public Class frmHiraDurReason
         ' FormActing stops a second copy of the reason manager from opening.
         If FormActing("frmHiraDURReasonManage") Then Exit Sub
 
-        Dim nfrmHiraDURReason As frmHiraDURReasonManage
-        nfrmHiraDURReason = New frmHiraDURReasonManage
+        Dim nfrmHiraDURReasonManage As frmHiraDURReasonManage
+        nfrmHiraDURReasonManage = New frmHiraDURReasonManage
 
         ' Ymd is set before firstSetting, which runs with it in place.
-        nfrmHiraDURReason.Ymd = Ymd
-        nfrmHiraDURReason.firstSetting()
-        Call nfrmHiraDURReason.ShowDialog()
+        nfrmHiraDURReasonManage.Ymd = Ymd
+        nfrmHiraDURReasonManage.firstSetting()
+        Call nfrmHiraDURReasonManage.ShowDialog()
     End Sub
 
     Private Sub btnSend_Click(sender As Object, e As EventArgs) Handles btnSend.Click
@@ -380,13 +378,13 @@ Partial Public Class frmHiraDurReason
         Dim Result As Long
         Dim level As String
         Dim exMediCode As String
-        Dim reasonIdx As Long
+        Dim cReasonCnt As Long
         Dim hiraExamCnt As Long
 
         If patientInfo Then
             Me.Close()
         End If
-        reasonIdx = 0
+        cReasonCnt = 0
         hiraExamCnt = 0
         With sprDurResult.Sheets(0)
             Dim colIdx = Function(colName As String) As Integer
@@ -427,7 +425,7 @@ Partial Public Class frmHiraDurReason
                             Case "0", "1", "5", "6" ''성분중복, 용량주의, 병용금기, 임부금기
                                 hiraExamCnt = hiraExamCnt + 1
                                 If Trim(cReasonText) <> "" Then
-                                    reasonIdx = reasonIdx + 1
+                                    cReasonCnt = cReasonCnt + 1
                                 End If
                         End Select
                 End Select
@@ -451,7 +449,7 @@ Continue_i:
         If Not durPhamacy Then
             ' Outside pharmacy mode, every counted result must have claim text before anything is
             ' sent.
-            If hiraExamCnt > reasonIdx Then
+            If hiraExamCnt > cReasonCnt Then
                 MsgBox("청구예외사유를 입력하지 않은 점검결과가 있습니다.!!", MsgBoxStyle.Critical, "예 시 회 사 (주)")
                 Exit Sub
             End If
