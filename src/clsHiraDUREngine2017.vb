@@ -6,9 +6,9 @@ Public Class clsHiraDUREngine2017
         Dim Yoyangno As String
         Dim WKS4 As String
         Dim R As Integer
-        Dim reTRY As Integer
+        Dim durMediIdx As Integer
         Dim durMediR() As durMediRecord
-        Dim durMediZZR() As durMediRecord
+        Dim durMedi2() As durMediRecord
 
         Dim durMediTb As String
 
@@ -127,9 +127,9 @@ Public Class clsHiraDUREngine2017
             .PrscYN = dlR.prscYn
         End With
 
-        reTRY = 0
-        ReDim durMediZZR(0)
-        ' durMediR holds records from index 1. durMediZZR keeps only the accepted medicines,
+        durMediIdx = 0
+        ReDim durMedi2(0)
+        ' durMediR holds records from index 1. durMedi2 keeps only the accepted medicines,
         ' starting at index 0, and prevIndex points back to the source index.
         For i = 1 To UBound(durMediR)
             R = durPres.AddMedicine(CType(durMediR(i).Yakgu, HiraDur.PrscType), durMediR(i).yCode, durMediR(i).ysMyung, durMediR(i).Sungbun, "", CType(durMediR(i).hToyak, Single), durMediR(i).Haesu, durMediR(i).Chongto, durMediR(i).Bigup, durMediR(i).inOut, durMediR(i).Yongbup)
@@ -137,10 +137,10 @@ Public Class clsHiraDUREngine2017
             If (R <> 0) Then
                 MsgBox("수진자명 : " & dlR.Suname & "(" & dlR.Chart & ") 진료일자 : " & Format(Val(dlR.Ymd), "0000년 00월 00일") & vbCrLf & vbCrLf & "오류 : AddMedicine 실패 => " & durMediR(i).ysMyung & "[" & durMediR(i).ysCode & "]" & vbCrLf & HIRADURErrorMessage(durClient, R), MsgBoxStyle.Critical, "예 시 시 스 템 (주)")
             Else
-                ReDim Preserve durMediZZR(reTRY)
-                durMediZZR(reTRY) = durMediR(i)
-                durMediZZR(reTRY).prevIndex = i
-                reTRY = reTRY + 1
+                ReDim Preserve durMedi2(durMediIdx)
+                durMedi2(durMediIdx) = durMediR(i)
+                durMedi2(durMediIdx).prevIndex = i
+                durMediIdx = durMediIdx + 1
             End If
         Next
         durRltSet.ClearReport()
@@ -196,7 +196,7 @@ Public Class clsHiraDUREngine2017
                         rltArrayAdd(durRltSet, durRlt2, "", "", "")
                         durRltSet.NextResult()
                     Next
-                    Call durMediUpdate(dlR, durRltSet, durRlt2, durMediZZR, durMediTb)
+                    Call durMediUpdate(dlR, durRltSet, durRlt2, durMedi2, durMediTb)
                     Call durListPhamacyUpdate(dlR)
                     Result = True
                 Else
@@ -229,17 +229,15 @@ L0:
     End Function
 
     Private Function HIRADURErrorMessage(durClient As HiraDur.IHIRAClient, errCode As Integer) As String
-        Dim R As String
-        R = durClient.GetHelpMessage(errCode)
-        Return R
+        Return durClient.GetHelpMessage(errCode)
     End Function
 
     Public Function HIRADURPhamacyCancel2017(tCon As MySql.Data.MySqlClient.MySqlConnection, sRec As pelnodexVarSetup.clsVarSetup.SuRec, ksRec() As pelnodexVarSetup.clsVarSetup.KwaSuRec, durClient As HiraDur.IHIRAClient, ByVal dlAuto As Double, reasonCD As String, Reason As String, Optional tappPath As String = "", Optional UsrR As pelnodexVarSetup.clsVarSetup.userRecord = Nothing) As Boolean
         Dim Yoyangno As String
         Dim R As Integer
-        Dim WCZ As Boolean
+        Dim cancelOk As Boolean
 
-        Dim WK1 As String
+        Dim sqlStr As String
         Dim GyobuN As String
 
         Dim dlR As durListRecord = New durListRecord
@@ -250,7 +248,7 @@ L0:
 
         Yoyangno = WKSREC(dlR.Saup).Yoyangno
 
-        WCZ = True
+        cancelOk = True
         durClient.AdminCode = Trim(Yoyangno)
         GyobuN = dlR.Ymd & Format(dlR.Gyobu, "00000")
 
@@ -265,30 +263,30 @@ L0:
                 ' No returns False.
                 Case 16004, 53004
                     If MsgBox("수진자명 : " & dlR.Suname & "(" & dlR.Chart & ") 진료일자 : " & Format(Val(dlR.Ymd), "0000년 00월 00일") & vbCrLf & vbCrLf & "점검취소실패 : [" & R & "] " & durClient.LastErrorMsg & vbCrLf & vbCrLf & "그래도, 삭제하시겠습니까?" & vbCrLf & "삭제하시면 심평원에 전송된 데이터와 달라질수 있습니다.!!", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "DUR 고객센터 (☎1644-2000)") = MsgBoxResult.No Then
-                        WCZ = False
+                        cancelOk = False
                     End If
                     GoTo L0
                 ' Any other failure returns False and leaves durlist unchanged.
                 Case Else
                     Call MsgBox("수진자명 : " & dlR.Suname & "(" & dlR.Chart & ") 진료일자 : " & Format(Val(dlR.Ymd), "0000년 00월 00일") & vbCrLf & vbCrLf & "점검취소실패 : [" & R & "] " & durClient.LastErrorMsg, MsgBoxStyle.Critical, "예 시 시 스 템 (주)")
-                    WCZ = False
+                    cancelOk = False
                     GoTo L0
             End Select
         End If
 
         ''취소 타 점검프로그램 다른점검일 경우 방송 안되는 문제점 방지 추가 
-        WK1 = " UPDATE durlist SET "
+        sqlStr = " UPDATE durlist SET "
         ' Setting dl_pmchk to '0' together with the reason code, reason text, time and user marks
         ' the row as cancelled. Text values are escaped before being placed in the SQL.
-        WK1 = WK1 & vbCrLf & " dl_pmchk = '0', "
-        WK1 = WK1 & vbCrLf & " dl_pmreasoncd = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(reasonCD) & "', "
-        WK1 = WK1 & vbCrLf & " dl_pmreason = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Reason) & "', "
-        WK1 = WK1 & vbCrLf & " dl_cadate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
-        WK1 = WK1 & vbCrLf & " dl_causer = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(USERNAME) & "' "
-        WK1 = WK1 & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
-        My_EXECUTE(myCon, WK1, "")
+        sqlStr = sqlStr & vbCrLf & " dl_pmchk = '0', "
+        sqlStr = sqlStr & vbCrLf & " dl_pmreasoncd = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(reasonCD) & "', "
+        sqlStr = sqlStr & vbCrLf & " dl_pmreason = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Reason) & "', "
+        sqlStr = sqlStr & vbCrLf & " dl_cadate = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
+        sqlStr = sqlStr & vbCrLf & " dl_causer = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(USERNAME) & "' "
+        sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
+        My_EXECUTE(myCon, sqlStr, "")
 L0:
-        Return WCZ
+        Return cancelOk
     End Function
     ''' <summary>
     ''' Returns True only when the user confirms a reason in the form. reasonCD and Reason are
@@ -331,18 +329,18 @@ L0:
     Public Function HIRADURSend2017(tCon As MySql.Data.MySqlClient.MySqlConnection, sRec As pelnodexVarSetup.clsVarSetup.SuRec, ksRec() As pelnodexVarSetup.clsVarSetup.KwaSuRec, durClient As HiraDur.IHIRAClient, durPres As HiraDur.IHIRAPrescription, durRltSet As HiraDur.IHIRAResultSet, Yoyangkiho As String, WJ As pelnodexCalculateStructure.clsCalculateStructure.wjtRecord, ojrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByRef ojyR() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, Baby As String, Ymd As String, ByRef Gyobu As String, ByRef tewonDay As String, ByRef pIlsu As Integer, ByRef jojeChamgo As String, ByRef inChanged As Boolean, tappPath As String, tUser As pelnodexVarSetup.clsVarSetup.userRecord, Optional ByRef notSend As Boolean = False, Optional ByRef Symd As String = "", Optional ByRef Eymd As String = "", Optional ByRef inOut As String = "", Optional ByRef repeatDay As Boolean = False, Optional ByRef orgPrscPresDt As String = "", Optional ByRef orgMprscGrantNo As String = "", Optional ByRef orgMrgNo As String = "", Optional ByRef notResult As String = "") As Boolean
 
         Dim Result As Boolean
-        Dim reTRY As Integer
+        Dim jyCount As Integer
         Dim R As Integer
-        Dim WK1 As String
+        Dim sqlStr As String
         Dim i, j As Integer
-        Dim ARRCount As Integer
-        Dim ojyZZR() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
+        Dim durJyIdx As Integer
+        Dim durJy() As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
         Dim zChanged As Boolean
 
         Dim lic01 As String = ""
         Dim WKS4 As String
         Dim newMedi As Boolean
-        Dim durMedi As String
+        Dim durMediTb As String
         Dim cntRetry As Integer
 
         Dim reasonCD, Reason, reasonDetail, reasonCode, reasonMessage As String
@@ -359,11 +357,11 @@ L0:
         If UCase(WKS4) <> "M" Then WKS4 = "L"
         If licenseSeek("0", WKS4, "B", Trim(WSREC.EdiDir), lic01) = False Then Return False
 
-        durMedi = "durmedi" & Left(Ymd, 4)
+        durMediTb = "durmedi" & Left(Ymd, 4)
         ' This is called before any row is written to the year's medicine table.
-        Call TableCreate(myCon, "dur", WSREC.DBDir, durMedi)
+        Call TableCreate(myCon, "dur", WSREC.DBDir, durMediTb)
         zChanged = False
-        reTRY = UBound(ojyR)
+        jyCount = UBound(ojyR)
 
         dlR = durListRead(ojrR, tewonDay, inOut)
         ' A new record gets a new serial from maxGyobuSeek and is sent with PrscYN "N". An
@@ -402,13 +400,13 @@ L0:
         Else
             ' An existing record with no edits and the same number of medicines skips the service
             ' call entirely and returns True.
-            If inChanged = False And reTRY = dlR.medCount Then
+            If inChanged = False And jyCount = dlR.medCount Then
                 Result = True
                 GoTo L0
             End If
 
             With dlR
-                Gyobu = .Ymd & Format(Val(.Gyobu), "00000")
+                Gyobu = .Ymd & Format(.Gyobu, "00000")
                 ' An existing record stored with serial 0 is given a new one.
                 If .Gyobu = 0 Then
                     Gyobu = maxGyobuSeek(ojrR)
@@ -444,15 +442,15 @@ L0:
         End With
 
         cntRetry = 0
-' Each retry rebuilds the request from scratch. The medicine list, newMedi, ojyZZR and ARRCount
+' Each retry rebuilds the request from scratch. The medicine list, newMedi, durJy and durJyIdx
 ' are all reset, so nothing from the failed attempt carries over.
 Retry:
         cntRetry = cntRetry + 1
         durClient.AdminCode = Trim(Yoyangkiho)
         durPres.ClearMedicine()
-        ' chk1 records whether the durlist row existed on entry. The failure paths below run their
-        ' DELETE only when it was 0, so an earlier row is never removed there.
-        Dim chk1 As Double = dlR.Auto
+        ' entryAuto records whether the durlist row existed on entry. The failure paths below run
+        ' their DELETE only when it was 0, so an earlier row is never removed there.
+        Dim entryAuto As Double = dlR.Auto
         With durPres
             .AdminType = "M"        '투약의뢰처방 P, 처방의약품 M
             .JuminNo = dlR.Jumin
@@ -490,10 +488,10 @@ Retry:
         End With
         newMedi = False
         Dim addYn As Boolean = False
-        ReDim ojyZZR(0)
-        ARRCount = 0
+        ReDim durJy(0)
+        durJyIdx = 0
         '총 투약량만큼 반복
-        For i = 1 To reTRY
+        For i = 1 To jyCount
             If dlR.Auto <> 0 And ojyR(i).OldJy = 0 And Not addYn Then
                 addYn = True
             End If
@@ -515,12 +513,12 @@ Retry:
                             newMedi = True
                     End Select
 
-                    ARRCount = ARRCount + 1
-                    ReDim Preserve ojyZZR(ARRCount)
-                    ojyZZR(ARRCount) = ojyR(i)
-                    ' OldJy in the copy holds the item's index in ojyR. ojyZZR is filled from
+                    durJyIdx = durJyIdx + 1
+                    ReDim Preserve durJy(durJyIdx)
+                    durJy(durJyIdx) = ojyR(i)
+                    ' OldJy in the copy holds the item's index in ojyR. durJy is filled from
                     ' index 1, and index 0 stays empty.
-                    ojyZZR(ARRCount).OldJy = i
+                    durJy(durJyIdx).OldJy = i
                 End If
             End If
 
@@ -528,13 +526,13 @@ Retry:
 
         ' On an existing record, a change in the accepted medicine count is also treated as a
         ' new-medicine change.
-        If (dlR.Auto <> 0) And (dlR.medCount <> ARRCount) Then newMedi = True
+        If (dlR.Auto <> 0) And (dlR.medCount <> durJyIdx) Then newMedi = True
 
-        dlR.medCount = ARRCount
+        dlR.medCount = durJyIdx
 
         ' When no medicine was accepted, the service is not called and nothing is saved. However,
         ' medCount has already been set to 0 in memory.
-        If UBound(ojyZZR) = 0 Then
+        If UBound(durJy) = 0 Then
             Result = True
             GoTo L0
         End If
@@ -637,7 +635,7 @@ L2:
             Case 0
                 ' The prescription and its medicines are saved before the results are read, so a
                 ' contraindicated ("C") result below returns False with the rows already written.
-                Call durTableInsert(dlR, ojyZZR, durMedi, newMedi, False)
+                Call durTableInsert(dlR, durJy, durMediTb, newMedi, False)
 
                 If durRltSet.Resultcnt > 0 Then
 
@@ -656,13 +654,13 @@ L2:
                             Case "D"
                         End Select
 
-                        ' MedicineSerialNo is used as an index into ojyZZR. Results past its upper
+                        ' MedicineSerialNo is used as an index into durJy. Results past its upper
                         ' bound are not recorded, but the cursor still advances.
-                        If (durRltSet.MedicineSerialNo <= UBound(ojyZZR)) Then
+                        If (durRltSet.MedicineSerialNo <= UBound(durJy)) Then
                             ' A reason saved earlier for the same chart, date, drug code, order
                             ' number, result type and level is reused. Without one, cReasonSeek
                             ' fills the reason fields.
-                            If sameReasonSeek(dlR.Chart, dlR.Ymd, ojyZZR(durRltSet.MedicineSerialNo).ysCode, ojyZZR(durRltSet.MedicineSerialNo).orderNumber, durRltSet.Type, Chr(durRltSet.Level), reasonCD, Reason, reasonDetail, reasonCode, reasonMessage, False) = True Then
+                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durJy(durRltSet.MedicineSerialNo).ysCode, durJy(durRltSet.MedicineSerialNo).orderNumber, durRltSet.Type, Chr(durRltSet.Level), reasonCD, Reason, reasonDetail, reasonCode, reasonMessage, False) = True Then
                                 If rltReportAdd(durRltSet, i, reasonCD, Reason, Chr(durRltSet.Level), False) = True Then
 
                                 End If
@@ -683,18 +681,18 @@ L2:
                     ' and the same delete runs when there are no results, so stale reasons do not
                     ' remain.
                     If dlR.Auto > 0 Then
-                        WK1 = " DELETE FROM durreasonlist "
-                        WK1 = WK1 & vbCrLf & " WHERE drl_dlauto = " & dlR.Auto & " "
-                        WK1 = WK1 + vbCrLf & " AND drl_dc <> '1' "
-                        My_EXECUTE(myCon, WK1, "")
+                        sqlStr = " DELETE FROM durreasonlist "
+                        sqlStr = sqlStr & vbCrLf & " WHERE drl_dlauto = " & dlR.Auto & " "
+                        sqlStr = sqlStr + vbCrLf & " AND drl_dc <> '1' "
+                        My_EXECUTE(myCon, sqlStr, "")
                     End If
-                    Call durRltInsert(dlR, durRltSet, durRlt2, ojyZZR, ojyR, durMedi)
+                    Call durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durMediTb)
                 Else
                     If dlR.Auto > 0 Then
-                        WK1 = " DELETE FROM durreasonlist "
-                        WK1 = WK1 & vbCrLf & " WHERE drl_dlauto = " & dlR.Auto & " "
-                        WK1 = WK1 + vbCrLf & " AND drl_dc <> '1' "
-                        My_EXECUTE(myCon, WK1, "")
+                        sqlStr = " DELETE FROM durreasonlist "
+                        sqlStr = sqlStr & vbCrLf & " WHERE drl_dlauto = " & dlR.Auto & " "
+                        sqlStr = sqlStr + vbCrLf & " AND drl_dc <> '1' "
+                        My_EXECUTE(myCon, sqlStr, "")
                     End If
 
                 End If
@@ -707,38 +705,38 @@ L2:
                        "계속하시면 심평원에 전송된 데이터와 달라질수 있습니다.!!", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "DUR 고객센터 (☎1644-2000)") = MsgBoxResult.No Then
                     Result = False
                     ' Answering No deletes the durlist row only if it did not exist on entry.
-                    If chk1 = 0 Then
+                    If entryAuto = 0 Then
 
-                        WK1 = " DELETE FROM durlist "
-                        WK1 = WK1 & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
-                        WK1 = WK1 + vbCrLf & " AND dl_dc <> '1' "
-                        My_EXECUTE(myCon, WK1, "")
+                        sqlStr = " DELETE FROM durlist "
+                        sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
+                        sqlStr = sqlStr + vbCrLf & " AND dl_dc <> '1' "
+                        My_EXECUTE(myCon, sqlStr, "")
                     End If
                     GoTo L0
                 Else
                     ' Continuing saves the prescription without any result or reason rows.
-                    Call durTableInsert(dlR, ojyZZR, durMedi, newMedi, False)
+                    Call durTableInsert(dlR, durJy, durMediTb, newMedi, False)
                     Result = True
                     GoTo L0
                 End If
             Case 2
                 Result = False
                 MsgBox("수진자명 : " & ojrR.Suname & "(" & ojrR.Chart & ") 진료일자 : " & Format(Val(ojrR.Ymd), "0000년 00월 00일") & vbCrLf & vbCrLf & "표준결과창에서 사유전송을 취소 하였습니다.!!", MsgBoxStyle.Critical, "예 시 시 스 템 (주)")
-                If chk1 = 0 Then
+                If entryAuto = 0 Then
 
-                    WK1 = " DELETE FROM durlist "
-                    WK1 = WK1 & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
-                    WK1 = WK1 + vbCrLf & " AND dl_dc <> '1' "
-                    My_EXECUTE(myCon, WK1, "")
+                    sqlStr = " DELETE FROM durlist "
+                    sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
+                    sqlStr = sqlStr + vbCrLf & " AND dl_dc <> '1' "
+                    My_EXECUTE(myCon, sqlStr, "")
                 End If
                 GoTo L0
             Case Else
                 Call MsgBox(errMsg, MsgBoxStyle.Critical, "DUR 고객센터 (☎1644-2000)")
-                If chk1 = 0 Then
-                    WK1 = " DELETE FROM durlist "
-                    WK1 = WK1 & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
-                    WK1 = WK1 + vbCrLf & " AND dl_dc <> '1' "
-                    My_EXECUTE(myCon, WK1, "")
+                If entryAuto = 0 Then
+                    sqlStr = " DELETE FROM durlist "
+                    sqlStr = sqlStr & vbCrLf & " WHERE dl_auto = " & dlR.Auto & " "
+                    sqlStr = sqlStr + vbCrLf & " AND dl_dc <> '1' "
+                    My_EXECUTE(myCon, sqlStr, "")
 
                 End If
                 Result = False
