@@ -5,7 +5,7 @@ Imports pelnodexModels
 Imports pelnodexModCommon
 Imports pelnodexModCommon.modCommon
 Imports pelnodexCalculateStructure.clsCalculateStructure
-Imports pelnodexModComSpread.modCommSpread
+Imports pelnodexModComSpread.modComSpread
 Imports pelnodexVarSetup.clsVarSetup
 Imports jalteTix.modHiraDUREngine
 
@@ -591,7 +591,7 @@ Public Class clsHiraDUREngine
         Dim RsRd As DataRow
         Dim runYmd As String
         Dim cancelOk As Boolean
-        Dim durSql As String
+        Dim drmTbl As String
 
         Dim notExit As Boolean
         Dim reasonCD As String
@@ -713,7 +713,7 @@ nextDurCancel:
                 End Select
             End If
 
-            durSql = "durmedi" & Strings.Left(dlR.Ymd, 4)
+            drmTbl = "durmedi" & Strings.Left(dlR.Ymd, 4)
             sqlHira = " UPDATE durlist SET "
             sqlHira = sqlHira & vbCrLf & " dl_dc = '1', "
             sqlHira = sqlHira & vbCrLf & " dl_dreasoncd = '" & EscapeSql(reasonCD) & "', "
@@ -733,7 +733,7 @@ nextDurCancel:
             My_EXECUTE(myCon, sqlHira, "")
 
             Try
-                sqlHira = " DELETE FROM " & durSql & " "
+                sqlHira = " DELETE FROM " & drmTbl & " "
                 sqlHira = sqlHira & vbCrLf & " WHERE drm_dlauto = " & dlR.Auto & " "
 
                 My_EXECUTE(myCon, sqlHira, "")
@@ -881,7 +881,7 @@ L0:
         Dim idx2 As Integer
         Dim idx3 As Integer
         Dim durSqlStr As String
-        Dim durCloneDbPath As String
+        Dim drmTbl As String
 
         Dim idx4 As Long
         Dim durJyIdx As Long
@@ -912,8 +912,8 @@ L0:
             Exit Function
         End If
 
-        durCloneDbPath = "durmedi" & Strings.Left(Ymd, 4)
-        TableCreate(myCon, "dur", WSREC.DBDir, durCloneDbPath)
+        drmTbl = "durmedi" & Strings.Left(Ymd, 4)
+        TableCreate(myCon, "dur", WSREC.DBDir, drmTbl)
 
         autoChange = False
 
@@ -1075,17 +1075,17 @@ L0:
             idx2 = 0
             Select Case ierr     '(accurrency) 참조 :  에러코드 정의
                 Case 0      '성공
-                    durTableInsert(dlR, durJy, durCloneDbPath, medChanged, False)
+                    durTableInsert(dlR, durJy, drmTbl, medChanged, False)
                     idx2 = 0
                 Case 16023, 16025 '유효하지않은 약품코드는 삭제후 다시 점검(16023)
-                    durTableInsert(dlR, durJy, durCloneDbPath, medChanged, False)
+                    durTableInsert(dlR, durJy, drmTbl, medChanged, False)
                     idx2 = 0
                     HIRADURSend2017 = True
                     Exit Function
                 Case 12001, 12011, 16004, 16005, 16006, 16011, 16012, _
                     32003, 32006, 32007, 33001, 33002, 33003, 33004, 33005, 33006, _
                     39999, 50001, 59001, 59002, 59003, 59004, 59997, 59998, 59999
-                    durTableInsert(dlR, durJy, durCloneDbPath, medChanged, False)
+                    durTableInsert(dlR, durJy, drmTbl, medChanged, False)
                     idx2 = 0
                     HIRADURSend2017 = True
                     Exit Function
@@ -1168,8 +1168,8 @@ L0:
                         End Select
 
                         If durRltSet.MedicineSerialNo <= UBound(durJy, 1) Then
-                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durJy(durRltSet.MedicineSerialNo).ysCode, durJy(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
-                                If rltReportAdd(durRltSet, CInt(idx4), mReason1, mReason2, CStr(Chr(durRltSet.Level)), False) = False Then
+                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durJy(durRltSet.MedicineSerialNo).ysCode, durJy(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), Chr(durRltSet.Level), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
+                                If rltReportAdd(durRltSet, CInt(idx4), mReason1, mReason2, Chr(durRltSet.Level), False) = False Then
                                     passiveSome = True
                                 End If
                             Else
@@ -1191,7 +1191,7 @@ L0:
                     If Trim(dlR.Weibgu) = "1" And (UCase(WSREC.Setup161) = "Y" And passiveAll = True Or passiveSome = False) Then
                         durReportSend(durClient, durPres, durRltSet)
 
-                        durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durCloneDbPath)
+                        durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, drmTbl)
                         HIRADURSend2017 = True
                     Else
                         With New frmHiraDurReason
@@ -1219,7 +1219,7 @@ L0:
                                 End If
                             Else
                                 HIRADURSend2017 = True
-                                durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durCloneDbPath)
+                                durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, drmTbl)
                             End If
 
                         End With
@@ -1248,7 +1248,7 @@ L0:
 
                     End If
                 Else
-                    durTableInsert(dlR, durJy, durCloneDbPath, medChanged, False)
+                    durTableInsert(dlR, durJy, drmTbl, medChanged, False)
                     HIRADURSend2017 = True
                 End If
                 Exit Function
@@ -1281,7 +1281,7 @@ L0:
         Dim idx2 As Integer
         Dim idx3 As Integer
         Dim durSqlStr As String
-        Dim durCloneDbPath As String
+        Dim drmTbl As String
 
         Dim idx4 As Long
         Dim durJyIdx As Long
@@ -1312,8 +1312,8 @@ L0:
             Exit Function
         End If
 
-        durCloneDbPath = "durmedi" & Strings.Left(Ymd, 4)
-        TableCreate(myCon, "dur", WSREC.DBDir, durCloneDbPath)
+        drmTbl = "durmedi" & Strings.Left(Ymd, 4)
+        TableCreate(myCon, "dur", WSREC.DBDir, drmTbl)
 
         autoChange = False
 
@@ -1408,7 +1408,7 @@ L0:
 
             HIRADURSend2017New = True
             If UBound(durJy, 1) <> 0 Then '점검된 약품이 있다면
-                durTableInsert(dlR, durJy, durCloneDbPath, medChanged, False)
+                durTableInsert(dlR, durJy, drmTbl, medChanged, False)
             End If
 
         Else
@@ -1509,20 +1509,20 @@ L0:
                     Case 0      '성공
                         idx2 = 0
                     Case 16023, 16025 '유효하지않은 약품코드는 삭제후 다시 점검(16023)
-                        durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                        durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                         idx2 = 0
                         HIRADURSend2017New = True
                         Exit Function
                     Case 12001, 12011, 16004, 16005, 16006, 16011, 16012, _
                         32003, 32006, 32007, 33001, 33002, 33003, 33004, 33005, 33006, _
                         39999, 50001, 59001, 59002, 59003, 59004, 59997, 59998, 59999
-                        durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                        durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                         idx2 = 0
                         HIRADURSend2017New = True
                         Exit Function
                     Case 13003
                         If Trim(Yoyangkiho) = "38280418" Then
-                            durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                            durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                             idx2 = 0
                             HIRADURSend2017New = True
                             Exit Function
@@ -1612,8 +1612,8 @@ L0:
                             End Select
 
                             If durRltSet.MedicineSerialNo <= UBound(durJy, 1) Then
-                                If sameReasonSeek(dlR.Chart, dlR.Ymd, durJy(durRltSet.MedicineSerialNo).ysCode, durJy(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
-                                    If rltReportAdd(durRltSet, CInt(idx4), mReason1, mReason2, CStr(Chr(durRltSet.Level)), False) = False Then
+                                If sameReasonSeek(dlR.Chart, dlR.Ymd, durJy(durRltSet.MedicineSerialNo).ysCode, durJy(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), Chr(durRltSet.Level), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
+                                    If rltReportAdd(durRltSet, CInt(idx4), mReason1, mReason2, Chr(durRltSet.Level), False) = False Then
                                         passiveSome = True
                                     End If
                                 Else
@@ -1633,15 +1633,15 @@ L0:
                             My_EXECUTE(myCon, durSqlStr, "")
                         End If
                         If Trim(dlR.Weibgu) = "1" And (UCase(WSREC.Setup161) = "Y" And passiveAll = True Or passiveSome = False) Then
-                            durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                            durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                             durReportSend(durClient, durPres, durRltSet)
-                            durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durCloneDbPath)
+                            durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, drmTbl)
                             HIRADURSend2017New = True
                         Else
                             If UBound(durRlt2, 1) < 1 Then
-                                durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                                durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                                 HIRADURSend2017New = True
-                                durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durCloneDbPath)
+                                durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, drmTbl)
                             Else
                                 With New frmHiraDurReason
                                     .durCancel = True
@@ -1663,16 +1663,16 @@ L0:
                                             My_EXECUTE(myCon, durSqlStr, "")
                                         End If
                                     Else
-                                        durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                                        durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                                         HIRADURSend2017New = True
-                                        durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, durCloneDbPath)
+                                        durRltInsert(dlR, durRltSet, durRlt2, durJy, ojyR, drmTbl)
                                     End If
 
                                 End With
                             End If
                         End If
                     Else
-                        durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                        durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                         If dlR.Auto > 0 Then
                             durSqlStr = " DELETE FROM durreasonlist "
                             durSqlStr = durSqlStr & vbCrLf & " WHERE drl_dlauto = " & dlR.Auto & " "
@@ -1695,7 +1695,7 @@ L0:
 
                         End If
                     Else
-                        durTableInsert(dlR, durJy, durCloneDbPath, medChanged, True)
+                        durTableInsert(dlR, durJy, drmTbl, medChanged, True)
                         HIRADURSend2017New = True
                     End If
                     Exit Function
@@ -1774,10 +1774,9 @@ L0:
         Dim Hmaxgb As String
         Dim i As Long
         Dim idx2 As Long
-        Dim durYcode As String
         Dim durMedi() As durMediRecord
         Dim durMedi2() As durMediRecord
-        Dim durCloneDbPath As String
+        Dim drmTbl As String
 
         Dim passiveAll As Boolean
         Dim passiveSome As Boolean
@@ -1804,7 +1803,7 @@ L0:
             Exit Function
         End If
 
-        durCloneDbPath = "durmedi" & Strings.Left(dlR.Ymd, 4)
+        drmTbl = "durmedi" & Strings.Left(dlR.Ymd, 4)
 
         With dlR
             If Trim(empCode) = "00" Then
@@ -1819,7 +1818,7 @@ L0:
         End With
 
         ReDim durMedi(0)
-        If drmReadFromDlAuto(dlAuto, durCloneDbPath, durMedi) = False Then
+        If drmReadFromDlAuto(dlAuto, drmTbl, durMedi) = False Then
             HIRADURPhamacySend2017 = False
             Exit Function
         End If
@@ -1840,8 +1839,7 @@ L0:
             .Yoyangkiho = Yoyangkiho
             .Hospital = Trim(WKSREC(.Saup).SangHo)
             If Trim(.Weibgu) = "2" Then
-                durYcode = Trim(.Type)
-                Select Case durYcode
+                Select Case Trim(.Type)
                     Case "23" : .Type = "05"
                 End Select
             End If
@@ -1859,7 +1857,7 @@ L0:
             .PregWmnYN = "N"
             If Trim(dlR.Pregnant) = "1" Then .PregWmnYN = "Y"
             .MprscIssueAdmin = Trim(dlR.Yoyangkiho)
-            .mprscGrantNo = dlR.Ymd & Format(Val(dlR.Gyobu), "00000")
+            .mprscGrantNo = dlR.Ymd & Format(dlR.Gyobu, "00000")
             .PrscAdminName = dlR.Hospital
             .PrscTel = WKSREC(dlR.Saup).TelNo
             .PrscFax = WKSREC(dlR.Saup).FaxNo
@@ -1960,13 +1958,13 @@ L0:
 
                         If durRltSet.MedicineSerialNo <= UBound(durMedi2, 1) Then
 
-                            If samePhamacyReasonSeek(durCloneDbPath, dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), reasonCD, reason) = True Then
-                                If rltReportAdd(durRltSet, CInt(i), reasonCD, reason, CStr(Chr(durRltSet.Level)), False) = False Then    '2017.05.31. 사유전송 저장
+                            If samePhamacyReasonSeek(drmTbl, dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), Chr(durRltSet.Level), reasonCD, reason) = True Then
+                                If rltReportAdd(durRltSet, CInt(i), reasonCD, reason, Chr(durRltSet.Level), False) = False Then    '2017.05.31. 사유전송 저장
                                     passiveSome = True
                                 End If
                             Else
-                                If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), reasonCD, reason, "", "", "", True) = True Then
-                                    If rltReportAdd(durRltSet, CInt(i), reasonCD, reason, CStr(Chr(durRltSet.Level)), False) = False Then
+                                If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), Chr(durRltSet.Level), reasonCD, reason, "", "", "", True) = True Then
+                                    If rltReportAdd(durRltSet, CInt(i), reasonCD, reason, Chr(durRltSet.Level), False) = False Then
                                         passiveSome = True
                                     End If
                                 Else
@@ -1980,7 +1978,7 @@ L0:
                     Next
                     If Trim(dlR.Weibgu) = "1" And (UCase(WSREC.Setup161) = "Y" And passiveAll = True Or passiveSome = False) Then  '2017.06.10.
                         durReportSend(durClient, durPres, durRltSet)
-                        durMediUpdate(dlR, durRltSet, durRlt2, durMedi2, durCloneDbPath)
+                        durMediUpdate(dlR, durRltSet, durRlt2, durMedi2, drmTbl)
                         durListPhamacyUpdate(dlR)
                         HIRADURPhamacySend2017 = True
                     Else
@@ -2000,7 +1998,7 @@ L0:
 
                             Else
                                 HIRADURPhamacySend2017 = True
-                                durMediUpdate(dlR, durRltSet, durRlt2, durMedi2, durCloneDbPath)
+                                durMediUpdate(dlR, durRltSet, durRlt2, durMedi2, drmTbl)
                                 durListPhamacyUpdate(dlR)
                             End If
                         End With
@@ -2250,8 +2248,8 @@ L0:
 
                         End Select
                         If durRltSet.MedicineSerialNo <= UBound(durMedi2, 1) Then
-                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), CStr(Chr(durRltSet.Level)), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
-                                rltReportAdd(durRltSet, idx2, mReason1, mReason2, CStr(Chr(durRltSet.Level)), True)
+                            If sameReasonSeek(dlR.Chart, dlR.Ymd, durMedi2(durRltSet.MedicineSerialNo).ysCode, durMedi2(durRltSet.MedicineSerialNo).orderNumber, CStr(durRltSet.Type), Chr(durRltSet.Level), mReason1, mReason2, mReason3, reasonCD, reason, False) = True Then
+                                rltReportAdd(durRltSet, idx2, mReason1, mReason2, Chr(durRltSet.Level), True)
                             End If
                             rltArrayAdd(durRltSet, durRlt2, mReason3, reasonCD, reason)
                         End If
