@@ -282,7 +282,7 @@ Module modHiraDUREngine
 
     Public Function DURUpdate(ByVal dbCon As MySql.Data.MySqlClient.MySqlConnection, ByVal DURPath As String, Optional ByVal notWindowsXp As String = "") As Boolean
         Dim mFile As String, sqlPgm As String, srcSqlPgm As String
-        Dim csvFile As String = ""
+        Dim csvFile43 As String = ""
         Dim csvFile44 As String = ""
         Dim csvFile46 As String = ""
         Dim csvFile47 As String = ""
@@ -311,7 +311,7 @@ Module modHiraDUREngine
             End If
         End If
 
-        csvFile = TableToCsvFile(mFile, sqlPgm, DURPath, "tbjbd43", notWindowsXp)
+        csvFile43 = TableToCsvFile(mFile, sqlPgm, DURPath, "tbjbd43", notWindowsXp)
         csvFile44 = TableToCsvFile(mFile, sqlPgm, DURPath, "tbjbd44", notWindowsXp)
         csvFile46 = TableToCsvFile(mFile, sqlPgm, DURPath, "tbjbd46", notWindowsXp)
         csvFile47 = TableToCsvFile(mFile, sqlPgm, DURPath, "tbjbd47", notWindowsXp)
@@ -355,8 +355,8 @@ Module modHiraDUREngine
             TBJBD63Update(dbCon, csvFile63)
         End If
 
-        If Dir(csvFile) <> "" Then
-            TBJBD43Update(dbCon, csvFile)
+        If Dir(csvFile43) <> "" Then
+            TBJBD43Update(dbCon, csvFile43)
         End If
 
         Return True
@@ -364,7 +364,7 @@ Module modHiraDUREngine
 
     Private Function TableToCsvFile(ByVal dbFile As String, ByVal pgFile As String, ByVal DURPath As String _
                                     , ByVal tableName As String, Optional ByVal notWindowsXp As String = "") As String
-        Dim csvFile As String, sqlPgm As String, sqlArg As String
+        Dim csvFile As String, shellPgm As String, shellArg As String
         Dim RC As Object
 
         csvFile = DURPath & "\" & tableName & ".csv"
@@ -377,14 +377,14 @@ Module modHiraDUREngine
         On Error Resume Next
 
         If UCase(notWindowsXp) = "Y" Then
-            sqlPgm = "command.com"
+            shellPgm = "command.com"
         Else
-            sqlPgm = "cmd.exe"
+            shellPgm = "cmd.exe"
         End If
 
         ' Paths are quoted, and the whole line once more, as the shell strips its first and last quote.
-        sqlArg = " /C """"" & pgFile & """ -list -batch """ & dbFile & """ "" SELECT * FROM " & tableName & " "" > """ & csvFile & """"""
-        RC = commandExecute(sqlPgm, sqlArg, True, False)
+        shellArg = " /C """"" & pgFile & """ -list -batch """ & dbFile & """ "" SELECT * FROM " & tableName & " "" > """ & csvFile & """"""
+        RC = commandExecute(shellPgm, shellArg, True, False)
 
         If RC = False Then
             Return ""
@@ -404,8 +404,7 @@ Module modHiraDUREngine
     End Sub
 
     Private Sub batchExecute(ByVal baseStr As String, ByVal sqlList As List(Of String))
-        Dim List As String = String.Join(",", sqlList.ToArray())
-        Dim sql = baseStr + " VALUES " + List
+        Dim sql = baseStr + " VALUES " + String.Join(",", sqlList.ToArray())
 
         My_EXECUTE(myCon, sql, "")
     End Sub
@@ -1020,8 +1019,7 @@ Module modHiraDUREngine
         If rs.Rows.Count = 0 Then
             dlReadFromAuto = False
         Else
-            Dim dRows As DataRow() = rs.Select()
-            odlR = dlReadFromRs(dRows(0))
+            odlR = dlReadFromRs(rs.Select()(0))
             dlReadFromAuto = True
         End If
 
@@ -1201,83 +1199,83 @@ Module modHiraDUREngine
     End Sub
 
     Public Function drlReadFromRs(ByVal dR As DataRow) As durReaonListRecord
-        Dim odlR As durReaonListRecord
+        Dim odrlR As durReaonListRecord
 
-        odlR.dlAuto = dR("drl_dlauto")
-        odlR.Auto = dR("drl_auto")
-        odlR.jyAuto = dR("drl_jyauto")
-        odlR.Saup = Trim(dR("drl_saup") & "")
-        odlR.Weibgu = Trim(dR("drl_weibgu") & "")
-        odlR.Chart = Trim(dR("drl_chart") & "")
-        odlR.Yuhyung = Trim(dR("drl_yuhyung") & "")
-        odlR.Jinchal = Trim(dR("drl_jinchal") & "")
-        odlR.Ymd = Trim(dR("drl_ymd") & "")
-        odlR.Index = dR("drl_index")
-        odlR.Seq = dR("drl_seq")
-        odlR.orderNumber = Trim(dR("drl_ordernumber") & "")
-        odlR.ysCode = Trim(dR("drl_yscode") & "")
-        odlR.yCode = Trim(dR("drl_ycode") & "")
-        odlR.ysMyung = Trim(dR("drl_ysmyung") & "")
-        odlR.Sungbun = Trim(dR("drl_sungbun") & "")
-        odlR.sungName = Trim(dR("drl_sungname") & "")
-        odlR.hToyak = dR("drl_htoyak")
-        odlR.Haesu = dR("drl_haesu")
-        odlR.Chongto = dR("drl_chongto")
-        odlR.Bigup = Trim(dR("drl_bigup") & "")
-        odlR.inOut = Trim(dR("drl_inout") & "")
-        odlR.Type = Trim(dR("drl_type") & "")
-        odlR.examType = Trim(dR("drl_examtype") & "")
-        odlR.Level = Trim(dR("drl_level") & "")
-        odlR.Message = Trim(dR("drl_message") & "")
-        odlR.Notice = Trim(dR("drl_notice") & "")
-        odlR.reasonCD = Trim(dR("drl_reasoncd") & "")
-        odlR.Reason = Trim(dR("drl_reason") & "")
-        odlR.creasonCD = Trim(dR("drl_creasoncd") & "")
-        odlR.cReason = Trim(dR("drl_creason") & "")
-        odlR.pelnodexCode = Trim(dR("drl_cspcode") & "")
-        odlR.Dymd = Trim(dR("drl_dymd") & "")
-        odlR.dTime = Trim(dR("drl_dtime") & "")
-        odlR.dGyobu = Trim(dR("drl_dgyobu") & "")
-        odlR.dYoyangkiho = Trim(dR("drl_dyoyangkiho") & "")
-        odlR.dHospital = Trim(dR("drl_dhospital") & "")
-        odlR.dHosTel = Trim(dR("drl_dhostel") & "")
-        odlR.dDocName = Trim(dR("drl_ddocname") & "")
-        odlR.dMeonheo = Trim(dR("drl_dmeonheo") & "")
-        odlR.pYmd = Trim(dR("drl_pymd") & "")
-        odlR.pTime = Trim(dR("drl_ptime") & "")
-        odlR.pYoyangkiho = Trim(dR("drl_pyoyangkiho") & "")
-        odlR.pHospital = Trim(dR("drl_phospital") & "")
-        odlR.pHosTel = Trim(dR("drl_phostel") & "")
-        odlR.pDocName = Trim(dR("drl_pdocname") & "")
-        odlR.pMeonheo = Trim(dR("drl_pmeonheo") & "")
-        odlR.dysCode = Trim(dR("drl_dyscode") & "")
-        odlR.dyCode = Trim(dR("drl_dycode") & "")
-        odlR.dysMyung = Trim(dR("drl_dysmyung") & "")
-        odlR.dSungbun = Trim(dR("drl_dsungbun") & "")
-        odlR.dSungName = Trim(dR("drl_dsungname") & "")
-        odlR.dhToyak = dR("drl_dhtoyak")
-        odlR.dHaesu = dR("drl_dhaesu")
-        odlR.dChongto = dR("drl_dchongto")
-        odlR.Dc = Trim(dR("drl_dc") & "")
-        odlR.inDate = Trim(dR("drl_indate") & "")
-        odlR.upDate = Trim(dR("drl_update") & "")
-        odlR.dcDate = Trim(dR("drl_dcdate") & "")
-        odlR.inUser = Trim(dR("drl_inuser") & "")
-        odlR.upUser = Trim(dR("drl_upuser") & "")
-        odlR.dcUser = Trim(dR("drl_dcuser") & "")
-        odlR.inSign = 0
-        odlR.upSign = 0
-        odlR.dcSign = 0
-        odlR.inCert = Trim(dR("drl_incert") & "")
-        odlR.upCert = Trim(dR("drl_upcert") & "")
-        odlR.dcCert = Trim(dR("drl_dccert") & "")
-        odlR.Etc1 = Trim(dR("drl_etc1") & "")
-        odlR.Etc2 = Trim(dR("drl_etc2") & "")
-        odlR.Etc3 = Trim(dR("drl_etc3") & "")
-        odlR.Etc4 = Trim(dR("drl_etc4") & "")
-        odlR.Etc5 = Trim(dR("drl_etc5") & "")
+        odrlR.dlAuto = dR("drl_dlauto")
+        odrlR.Auto = dR("drl_auto")
+        odrlR.jyAuto = dR("drl_jyauto")
+        odrlR.Saup = Trim(dR("drl_saup") & "")
+        odrlR.Weibgu = Trim(dR("drl_weibgu") & "")
+        odrlR.Chart = Trim(dR("drl_chart") & "")
+        odrlR.Yuhyung = Trim(dR("drl_yuhyung") & "")
+        odrlR.Jinchal = Trim(dR("drl_jinchal") & "")
+        odrlR.Ymd = Trim(dR("drl_ymd") & "")
+        odrlR.Index = dR("drl_index")
+        odrlR.Seq = dR("drl_seq")
+        odrlR.orderNumber = Trim(dR("drl_ordernumber") & "")
+        odrlR.ysCode = Trim(dR("drl_yscode") & "")
+        odrlR.yCode = Trim(dR("drl_ycode") & "")
+        odrlR.ysMyung = Trim(dR("drl_ysmyung") & "")
+        odrlR.Sungbun = Trim(dR("drl_sungbun") & "")
+        odrlR.sungName = Trim(dR("drl_sungname") & "")
+        odrlR.hToyak = dR("drl_htoyak")
+        odrlR.Haesu = dR("drl_haesu")
+        odrlR.Chongto = dR("drl_chongto")
+        odrlR.Bigup = Trim(dR("drl_bigup") & "")
+        odrlR.inOut = Trim(dR("drl_inout") & "")
+        odrlR.Type = Trim(dR("drl_type") & "")
+        odrlR.examType = Trim(dR("drl_examtype") & "")
+        odrlR.Level = Trim(dR("drl_level") & "")
+        odrlR.Message = Trim(dR("drl_message") & "")
+        odrlR.Notice = Trim(dR("drl_notice") & "")
+        odrlR.reasonCD = Trim(dR("drl_reasoncd") & "")
+        odrlR.Reason = Trim(dR("drl_reason") & "")
+        odrlR.creasonCD = Trim(dR("drl_creasoncd") & "")
+        odrlR.cReason = Trim(dR("drl_creason") & "")
+        odrlR.pelnodexCode = Trim(dR("drl_cspcode") & "")
+        odrlR.Dymd = Trim(dR("drl_dymd") & "")
+        odrlR.dTime = Trim(dR("drl_dtime") & "")
+        odrlR.dGyobu = Trim(dR("drl_dgyobu") & "")
+        odrlR.dYoyangkiho = Trim(dR("drl_dyoyangkiho") & "")
+        odrlR.dHospital = Trim(dR("drl_dhospital") & "")
+        odrlR.dHosTel = Trim(dR("drl_dhostel") & "")
+        odrlR.dDocName = Trim(dR("drl_ddocname") & "")
+        odrlR.dMeonheo = Trim(dR("drl_dmeonheo") & "")
+        odrlR.pYmd = Trim(dR("drl_pymd") & "")
+        odrlR.pTime = Trim(dR("drl_ptime") & "")
+        odrlR.pYoyangkiho = Trim(dR("drl_pyoyangkiho") & "")
+        odrlR.pHospital = Trim(dR("drl_phospital") & "")
+        odrlR.pHosTel = Trim(dR("drl_phostel") & "")
+        odrlR.pDocName = Trim(dR("drl_pdocname") & "")
+        odrlR.pMeonheo = Trim(dR("drl_pmeonheo") & "")
+        odrlR.dysCode = Trim(dR("drl_dyscode") & "")
+        odrlR.dyCode = Trim(dR("drl_dycode") & "")
+        odrlR.dysMyung = Trim(dR("drl_dysmyung") & "")
+        odrlR.dSungbun = Trim(dR("drl_dsungbun") & "")
+        odrlR.dSungName = Trim(dR("drl_dsungname") & "")
+        odrlR.dhToyak = dR("drl_dhtoyak")
+        odrlR.dHaesu = dR("drl_dhaesu")
+        odrlR.dChongto = dR("drl_dchongto")
+        odrlR.Dc = Trim(dR("drl_dc") & "")
+        odrlR.inDate = Trim(dR("drl_indate") & "")
+        odrlR.upDate = Trim(dR("drl_update") & "")
+        odrlR.dcDate = Trim(dR("drl_dcdate") & "")
+        odrlR.inUser = Trim(dR("drl_inuser") & "")
+        odrlR.upUser = Trim(dR("drl_upuser") & "")
+        odrlR.dcUser = Trim(dR("drl_dcuser") & "")
+        odrlR.inSign = 0
+        odrlR.upSign = 0
+        odrlR.dcSign = 0
+        odrlR.inCert = Trim(dR("drl_incert") & "")
+        odrlR.upCert = Trim(dR("drl_upcert") & "")
+        odrlR.dcCert = Trim(dR("drl_dccert") & "")
+        odrlR.Etc1 = Trim(dR("drl_etc1") & "")
+        odrlR.Etc2 = Trim(dR("drl_etc2") & "")
+        odrlR.Etc3 = Trim(dR("drl_etc3") & "")
+        odrlR.Etc4 = Trim(dR("drl_etc4") & "")
+        odrlR.Etc5 = Trim(dR("drl_etc5") & "")
 
-        drlReadFromRs = odlR
+        drlReadFromRs = odrlR
     End Function
 
     Public Sub drlRecordClear(ByRef drlR As durReaonListRecord)
