@@ -17,7 +17,7 @@ Module modMain
         Dim engine As New clsHiraDUREngine
         Dim durClient As IHIRAClient = Nothing, durPres As IHIRAPrescription = Nothing, durRltSet As IHIRAResultSet = Nothing
         Dim job = If(args.Length > 0, args(0), "list").Split(":"c)
-        Dim a = Function(i As Integer) If(i < args.Length, args(i), "")
+        Dim arg = Function(i As Integer) If(i < args.Length, args(i), "")
         Dim opt = Function(name As String, dflt As String) If(args.Where(Function(w) w.StartsWith(name & "=")).Select(Function(w) w.Substring(name.Length + 1)).FirstOrDefault(), dflt)
         Dim saup = opt("saup", "01"), ok = True
         HIRADURCreate(saup, durClient, durPres, durRltSet)
@@ -29,20 +29,20 @@ Module modMain
             Case "send"
                 ok = Send(If(job.Length > 1, job(1), ""), args, saup, opt, durClient, durPres, durRltSet)
             Case "cancel"
-                ok = HIRADUR2CancelSend(durClient, WKSREC(saup).Yoyangno, saup, opt("weibgu", "2"), a(1), "", "", a(2), a(3), True)
+                ok = HIRADUR2CancelSend(durClient, WKSREC(saup).Yoyangno, saup, opt("weibgu", "2"), arg(1), "", "", arg(2), arg(3), True)
             Case "resend"
                 ok = engine.HIRADURBackGroundSend(durClient, durPres, durRltSet, COMNAME)
             Case "birth"
-                ok = engine.HIRADURBirthInfo(durClient, durPres, durRltSet, saup, a(1), a(3), a(2), HUsrR)
+                ok = engine.HIRADURBirthInfo(durClient, durPres, durRltSet, saup, arg(1), arg(3), arg(2), HUsrR)
             Case "patient"
-                ok = engine.HIRADURPaitentInfo(myCon, WSREC, WKSREC, durClient, durPres, durRltSet, saup, wjJuminSeek(a(1), ""),
-                                               FirstRow("SELECT wj_suname FROM wj WHERE wj_chart = @p0", a(1))("wj_suname") & "", a(2), HUsrR, APPPATH)
+                ok = engine.HIRADURPaitentInfo(myCon, WSREC, WKSREC, durClient, durPres, durRltSet, saup, wjJuminSeek(arg(1), ""),
+                                               FirstRow("SELECT wj_suname FROM wj WHERE wj_chart = @p0", arg(1))("wj_suname") & "", arg(2), HUsrR, APPPATH)
             Case "medinfo"
-                ok = engine.HIRADURMediInfo(durClient, a(1))
+                ok = engine.HIRADURMediInfo(durClient, arg(1))
             Case "sync"
                 engine.HIRADUR2Sync(WKSREC(saup).Yoyangno)
             Case "update"
-                ok = engine.HiraDURUpdate(myCon, a(1))
+                ok = engine.HiraDURUpdate(myCon, arg(1))
             Case "reason"
                 Dim dlg As New frmHiraDUREngine
                 dlg.ShowDialog()
